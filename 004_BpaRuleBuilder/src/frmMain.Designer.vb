@@ -1,0 +1,798 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
+        Me.lvRules = New System.Windows.Forms.ListView()
+        Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader3 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader4 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.CMSLV = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.RemoveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
+        Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LoadBPAToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddRuleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddRegistryItemToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddServiceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddINIToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddTaskToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OFD = New System.Windows.Forms.OpenFileDialog()
+        Me.SFD = New System.Windows.Forms.SaveFileDialog()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.TeDescription = New System.Windows.Forms.TextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.tcDetails = New System.Windows.Forms.TabControl()
+        Me.tpService = New System.Windows.Forms.TabPage()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.CBEServiceStatus = New System.Windows.Forms.ComboBox()
+        Me.teServiceValueName = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.CBEServiceStartup = New System.Windows.Forms.ComboBox()
+        Me.teSVCItemName = New System.Windows.Forms.TextBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.tpRegistry = New System.Windows.Forms.TabPage()
+        Me.teRegItemName = New System.Windows.Forms.TextBox()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.teRegExpectedValue = New System.Windows.Forms.TextBox()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.teREGValueName = New System.Windows.Forms.TextBox()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.teREGPath = New System.Windows.Forms.TextBox()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.cbREGType = New System.Windows.Forms.ComboBox()
+        Me.tpIni = New System.Windows.Forms.TabPage()
+        Me.tpTask = New System.Windows.Forms.TabPage()
+        Me.teTaskPath = New System.Windows.Forms.TextBox()
+        Me.cbTaskDisabled = New System.Windows.Forms.CheckBox()
+        Me.tetaskValueName = New System.Windows.Forms.TextBox()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.Label12 = New System.Windows.Forms.Label()
+        Me.teTaskItemName = New System.Windows.Forms.TextBox()
+        Me.Label13 = New System.Windows.Forms.Label()
+        Me.tpDetails = New System.Windows.Forms.TabPage()
+        Me.teDetails = New System.Windows.Forms.TextBox()
+        Me.teiniExpectedValue = New System.Windows.Forms.TextBox()
+        Me.Label16 = New System.Windows.Forms.Label()
+        Me.teiniValueName = New System.Windows.Forms.TextBox()
+        Me.Label17 = New System.Windows.Forms.Label()
+        Me.teINISection = New System.Windows.Forms.TextBox()
+        Me.Label18 = New System.Windows.Forms.Label()
+        Me.teiniPath = New System.Windows.Forms.TextBox()
+        Me.Label19 = New System.Windows.Forms.Label()
+        Me.teiniName = New System.Windows.Forms.TextBox()
+        Me.Label20 = New System.Windows.Forms.Label()
+        Me.CMSLV.SuspendLayout()
+        Me.MenuStrip1.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.tcDetails.SuspendLayout()
+        Me.tpService.SuspendLayout()
+        Me.tpRegistry.SuspendLayout()
+        Me.tpIni.SuspendLayout()
+        Me.tpTask.SuspendLayout()
+        Me.tpDetails.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'lvRules
+        '
+        Me.lvRules.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.lvRules.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader3, Me.ColumnHeader4})
+        Me.lvRules.ContextMenuStrip = Me.CMSLV
+        Me.lvRules.FullRowSelect = True
+        Me.lvRules.GridLines = True
+        Me.lvRules.Location = New System.Drawing.Point(0, 24)
+        Me.lvRules.MultiSelect = False
+        Me.lvRules.Name = "lvRules"
+        Me.lvRules.Size = New System.Drawing.Size(666, 376)
+        Me.lvRules.TabIndex = 2
+        Me.lvRules.UseCompatibleStateImageBehavior = False
+        Me.lvRules.View = System.Windows.Forms.View.Details
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Text = "Name:"
+        Me.ColumnHeader1.Width = 113
+        '
+        'ColumnHeader3
+        '
+        Me.ColumnHeader3.Text = "Type:"
+        Me.ColumnHeader3.Width = 137
+        '
+        'ColumnHeader4
+        '
+        Me.ColumnHeader4.Text = "Expected Value:"
+        Me.ColumnHeader4.Width = 111
+        '
+        'CMSLV
+        '
+        Me.CMSLV.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.RemoveToolStripMenuItem})
+        Me.CMSLV.Name = "CMSLV"
+        Me.CMSLV.Size = New System.Drawing.Size(118, 26)
+        '
+        'RemoveToolStripMenuItem
+        '
+        Me.RemoveToolStripMenuItem.Name = "RemoveToolStripMenuItem"
+        Me.RemoveToolStripMenuItem.Size = New System.Drawing.Size(117, 22)
+        Me.RemoveToolStripMenuItem.Text = "Remove"
+        '
+        'MenuStrip1
+        '
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.AddRuleToolStripMenuItem})
+        Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.MenuStrip1.Name = "MenuStrip1"
+        Me.MenuStrip1.Size = New System.Drawing.Size(1009, 24)
+        Me.MenuStrip1.TabIndex = 3
+        Me.MenuStrip1.Text = "MenuStrip1"
+        '
+        'FileToolStripMenuItem
+        '
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LoadBPAToolStripMenuItem, Me.SaveToolStripMenuItem, Me.ToolStripSeparator1, Me.ExitToolStripMenuItem})
+        Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
+        Me.FileToolStripMenuItem.Size = New System.Drawing.Size(37, 20)
+        Me.FileToolStripMenuItem.Text = "File"
+        '
+        'LoadBPAToolStripMenuItem
+        '
+        Me.LoadBPAToolStripMenuItem.Name = "LoadBPAToolStripMenuItem"
+        Me.LoadBPAToolStripMenuItem.Size = New System.Drawing.Size(100, 22)
+        Me.LoadBPAToolStripMenuItem.Text = "Load"
+        '
+        'SaveToolStripMenuItem
+        '
+        Me.SaveToolStripMenuItem.Name = "SaveToolStripMenuItem"
+        Me.SaveToolStripMenuItem.Size = New System.Drawing.Size(100, 22)
+        Me.SaveToolStripMenuItem.Text = "Save"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(97, 6)
+        '
+        'ExitToolStripMenuItem
+        '
+        Me.ExitToolStripMenuItem.Name = "ExitToolStripMenuItem"
+        Me.ExitToolStripMenuItem.Size = New System.Drawing.Size(100, 22)
+        Me.ExitToolStripMenuItem.Text = "Exit"
+        '
+        'AddRuleToolStripMenuItem
+        '
+        Me.AddRuleToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddRegistryItemToolStripMenuItem, Me.AddServiceToolStripMenuItem, Me.AddINIToolStripMenuItem, Me.AddTaskToolStripMenuItem})
+        Me.AddRuleToolStripMenuItem.Name = "AddRuleToolStripMenuItem"
+        Me.AddRuleToolStripMenuItem.Size = New System.Drawing.Size(67, 20)
+        Me.AddRuleToolStripMenuItem.Text = "Add Rule"
+        '
+        'AddRegistryItemToolStripMenuItem
+        '
+        Me.AddRegistryItemToolStripMenuItem.Name = "AddRegistryItemToolStripMenuItem"
+        Me.AddRegistryItemToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.AddRegistryItemToolStripMenuItem.Text = "Add Registry Item"
+        '
+        'AddServiceToolStripMenuItem
+        '
+        Me.AddServiceToolStripMenuItem.Name = "AddServiceToolStripMenuItem"
+        Me.AddServiceToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.AddServiceToolStripMenuItem.Text = "Add Service"
+        '
+        'AddINIToolStripMenuItem
+        '
+        Me.AddINIToolStripMenuItem.Name = "AddINIToolStripMenuItem"
+        Me.AddINIToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.AddINIToolStripMenuItem.Text = "Add INI"
+        '
+        'AddTaskToolStripMenuItem
+        '
+        Me.AddTaskToolStripMenuItem.Name = "AddTaskToolStripMenuItem"
+        Me.AddTaskToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.AddTaskToolStripMenuItem.Text = "Add Task"
+        '
+        'OFD
+        '
+        Me.OFD.CheckFileExists = False
+        Me.OFD.Filter = "XML Files|*.xml|All files|*.*"
+        '
+        'SFD
+        '
+        Me.SFD.CheckPathExists = False
+        Me.SFD.CreatePrompt = True
+        Me.SFD.FileName = "BPAProfile.xml"
+        Me.SFD.Filter = "XML Files|*.xml|All files|*.*"
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.GroupBox1)
+        Me.GroupBox2.Controls.Add(Me.tcDetails)
+        Me.GroupBox2.Dock = System.Windows.Forms.DockStyle.Right
+        Me.GroupBox2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GroupBox2.Location = New System.Drawing.Point(666, 24)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(343, 376)
+        Me.GroupBox2.TabIndex = 7
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "BPA Details:"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.TeDescription)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GroupBox1.Location = New System.Drawing.Point(3, 211)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(337, 117)
+        Me.GroupBox1.TabIndex = 5
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Description:"
+        '
+        'TeDescription
+        '
+        Me.TeDescription.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TeDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TeDescription.Location = New System.Drawing.Point(3, 16)
+        Me.TeDescription.Multiline = True
+        Me.TeDescription.Name = "TeDescription"
+        Me.TeDescription.ReadOnly = True
+        Me.TeDescription.Size = New System.Drawing.Size(331, 98)
+        Me.TeDescription.TabIndex = 1
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(16, 23)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(0, 13)
+        Me.Label1.TabIndex = 0
+        '
+        'tcDetails
+        '
+        Me.tcDetails.Controls.Add(Me.tpService)
+        Me.tcDetails.Controls.Add(Me.tpRegistry)
+        Me.tcDetails.Controls.Add(Me.tpIni)
+        Me.tcDetails.Controls.Add(Me.tpTask)
+        Me.tcDetails.Controls.Add(Me.tpDetails)
+        Me.tcDetails.Dock = System.Windows.Forms.DockStyle.Top
+        Me.tcDetails.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tcDetails.Location = New System.Drawing.Point(3, 16)
+        Me.tcDetails.Name = "tcDetails"
+        Me.tcDetails.SelectedIndex = 0
+        Me.tcDetails.Size = New System.Drawing.Size(337, 193)
+        Me.tcDetails.TabIndex = 0
+        '
+        'tpService
+        '
+        Me.tpService.Controls.Add(Me.Label3)
+        Me.tpService.Controls.Add(Me.CBEServiceStatus)
+        Me.tpService.Controls.Add(Me.teServiceValueName)
+        Me.tpService.Controls.Add(Me.Label4)
+        Me.tpService.Controls.Add(Me.Label2)
+        Me.tpService.Controls.Add(Me.CBEServiceStartup)
+        Me.tpService.Controls.Add(Me.teSVCItemName)
+        Me.tpService.Controls.Add(Me.Label5)
+        Me.tpService.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tpService.Location = New System.Drawing.Point(4, 22)
+        Me.tpService.Name = "tpService"
+        Me.tpService.Padding = New System.Windows.Forms.Padding(3)
+        Me.tpService.Size = New System.Drawing.Size(329, 167)
+        Me.tpService.TabIndex = 1
+        Me.tpService.Text = "Service:"
+        Me.tpService.UseVisualStyleBackColor = True
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(97, 88)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(79, 13)
+        Me.Label3.TabIndex = 35
+        Me.Label3.Text = "Service Status:"
+        '
+        'CBEServiceStatus
+        '
+        Me.CBEServiceStatus.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CBEServiceStatus.Enabled = False
+        Me.CBEServiceStatus.FormattingEnabled = True
+        Me.CBEServiceStatus.Items.AddRange(New Object() {"started", "stopped"})
+        Me.CBEServiceStatus.Location = New System.Drawing.Point(182, 85)
+        Me.CBEServiceStatus.Name = "CBEServiceStatus"
+        Me.CBEServiceStatus.Size = New System.Drawing.Size(132, 21)
+        Me.CBEServiceStatus.TabIndex = 34
+        '
+        'teServiceValueName
+        '
+        Me.teServiceValueName.Location = New System.Drawing.Point(90, 32)
+        Me.teServiceValueName.Name = "teServiceValueName"
+        Me.teServiceValueName.ReadOnly = True
+        Me.teServiceValueName.Size = New System.Drawing.Size(224, 20)
+        Me.teServiceValueName.TabIndex = 33
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(9, 35)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(75, 13)
+        Me.Label4.TabIndex = 32
+        Me.Label4.Text = "Service name:"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(93, 61)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(83, 13)
+        Me.Label2.TabIndex = 31
+        Me.Label2.Text = "Service Startup:"
+        '
+        'CBEServiceStartup
+        '
+        Me.CBEServiceStartup.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CBEServiceStartup.Enabled = False
+        Me.CBEServiceStartup.FormattingEnabled = True
+        Me.CBEServiceStartup.Items.AddRange(New Object() {"Automatic", "Automatic (Delayed)", "Manual", "Disabled"})
+        Me.CBEServiceStartup.Location = New System.Drawing.Point(182, 58)
+        Me.CBEServiceStartup.Name = "CBEServiceStartup"
+        Me.CBEServiceStartup.Size = New System.Drawing.Size(132, 21)
+        Me.CBEServiceStartup.TabIndex = 30
+        '
+        'teSVCItemName
+        '
+        Me.teSVCItemName.Location = New System.Drawing.Point(76, 6)
+        Me.teSVCItemName.Name = "teSVCItemName"
+        Me.teSVCItemName.ReadOnly = True
+        Me.teSVCItemName.Size = New System.Drawing.Size(238, 20)
+        Me.teSVCItemName.TabIndex = 29
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(9, 9)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(61, 13)
+        Me.Label5.TabIndex = 28
+        Me.Label5.Text = "Item Name:"
+        '
+        'tpRegistry
+        '
+        Me.tpRegistry.Controls.Add(Me.teRegItemName)
+        Me.tpRegistry.Controls.Add(Me.Label10)
+        Me.tpRegistry.Controls.Add(Me.teRegExpectedValue)
+        Me.tpRegistry.Controls.Add(Me.Label6)
+        Me.tpRegistry.Controls.Add(Me.teREGValueName)
+        Me.tpRegistry.Controls.Add(Me.Label7)
+        Me.tpRegistry.Controls.Add(Me.teREGPath)
+        Me.tpRegistry.Controls.Add(Me.Label8)
+        Me.tpRegistry.Controls.Add(Me.Label9)
+        Me.tpRegistry.Controls.Add(Me.cbREGType)
+        Me.tpRegistry.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tpRegistry.Location = New System.Drawing.Point(4, 22)
+        Me.tpRegistry.Name = "tpRegistry"
+        Me.tpRegistry.Size = New System.Drawing.Size(329, 167)
+        Me.tpRegistry.TabIndex = 2
+        Me.tpRegistry.Text = "Registry:"
+        Me.tpRegistry.UseVisualStyleBackColor = True
+        '
+        'teRegItemName
+        '
+        Me.teRegItemName.Location = New System.Drawing.Point(76, 6)
+        Me.teRegItemName.Name = "teRegItemName"
+        Me.teRegItemName.ReadOnly = True
+        Me.teRegItemName.Size = New System.Drawing.Size(238, 20)
+        Me.teRegItemName.TabIndex = 31
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.Location = New System.Drawing.Point(9, 9)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(61, 13)
+        Me.Label10.TabIndex = 30
+        Me.Label10.Text = "Item Name:"
+        '
+        'teRegExpectedValue
+        '
+        Me.teRegExpectedValue.Location = New System.Drawing.Point(99, 129)
+        Me.teRegExpectedValue.Name = "teRegExpectedValue"
+        Me.teRegExpectedValue.ReadOnly = True
+        Me.teRegExpectedValue.Size = New System.Drawing.Size(215, 20)
+        Me.teRegExpectedValue.TabIndex = 19
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Location = New System.Drawing.Point(9, 132)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(84, 13)
+        Me.Label6.TabIndex = 18
+        Me.Label6.Text = "Expected value:"
+        '
+        'teREGValueName
+        '
+        Me.teREGValueName.Location = New System.Drawing.Point(99, 103)
+        Me.teREGValueName.Name = "teREGValueName"
+        Me.teREGValueName.ReadOnly = True
+        Me.teREGValueName.Size = New System.Drawing.Size(215, 20)
+        Me.teREGValueName.TabIndex = 17
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Location = New System.Drawing.Point(9, 106)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(66, 13)
+        Me.Label7.TabIndex = 16
+        Me.Label7.Text = "Value name:"
+        '
+        'teREGPath
+        '
+        Me.teREGPath.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.teREGPath.Location = New System.Drawing.Point(47, 59)
+        Me.teREGPath.Multiline = True
+        Me.teREGPath.Name = "teREGPath"
+        Me.teREGPath.ReadOnly = True
+        Me.teREGPath.Size = New System.Drawing.Size(267, 38)
+        Me.teREGPath.TabIndex = 15
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Location = New System.Drawing.Point(9, 62)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(32, 13)
+        Me.Label8.TabIndex = 14
+        Me.Label8.Text = "Path:"
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Location = New System.Drawing.Point(142, 35)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(34, 13)
+        Me.Label9.TabIndex = 13
+        Me.Label9.Text = "Type:"
+        '
+        'cbREGType
+        '
+        Me.cbREGType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbREGType.Enabled = False
+        Me.cbREGType.FormattingEnabled = True
+        Me.cbREGType.Items.AddRange(New Object() {"String", "Expandable String", "Dword"})
+        Me.cbREGType.Location = New System.Drawing.Point(182, 32)
+        Me.cbREGType.Name = "cbREGType"
+        Me.cbREGType.Size = New System.Drawing.Size(132, 21)
+        Me.cbREGType.TabIndex = 12
+        '
+        'tpIni
+        '
+        Me.tpIni.Controls.Add(Me.teiniExpectedValue)
+        Me.tpIni.Controls.Add(Me.Label16)
+        Me.tpIni.Controls.Add(Me.teiniValueName)
+        Me.tpIni.Controls.Add(Me.Label17)
+        Me.tpIni.Controls.Add(Me.teINISection)
+        Me.tpIni.Controls.Add(Me.Label18)
+        Me.tpIni.Controls.Add(Me.teiniPath)
+        Me.tpIni.Controls.Add(Me.Label19)
+        Me.tpIni.Controls.Add(Me.teiniName)
+        Me.tpIni.Controls.Add(Me.Label20)
+        Me.tpIni.Location = New System.Drawing.Point(4, 22)
+        Me.tpIni.Name = "tpIni"
+        Me.tpIni.Size = New System.Drawing.Size(329, 167)
+        Me.tpIni.TabIndex = 3
+        Me.tpIni.Text = "INI:"
+        Me.tpIni.UseVisualStyleBackColor = True
+        '
+        'tpTask
+        '
+        Me.tpTask.Controls.Add(Me.teTaskPath)
+        Me.tpTask.Controls.Add(Me.cbTaskDisabled)
+        Me.tpTask.Controls.Add(Me.tetaskValueName)
+        Me.tpTask.Controls.Add(Me.Label11)
+        Me.tpTask.Controls.Add(Me.Label12)
+        Me.tpTask.Controls.Add(Me.teTaskItemName)
+        Me.tpTask.Controls.Add(Me.Label13)
+        Me.tpTask.Location = New System.Drawing.Point(4, 22)
+        Me.tpTask.Name = "tpTask"
+        Me.tpTask.Size = New System.Drawing.Size(329, 167)
+        Me.tpTask.TabIndex = 4
+        Me.tpTask.Text = "Task:"
+        Me.tpTask.UseVisualStyleBackColor = True
+        '
+        'teTaskPath
+        '
+        Me.teTaskPath.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.teTaskPath.Location = New System.Drawing.Point(47, 32)
+        Me.teTaskPath.Multiline = True
+        Me.teTaskPath.Name = "teTaskPath"
+        Me.teTaskPath.ReadOnly = True
+        Me.teTaskPath.Size = New System.Drawing.Size(267, 38)
+        Me.teTaskPath.TabIndex = 34
+        '
+        'cbTaskDisabled
+        '
+        Me.cbTaskDisabled.AutoSize = True
+        Me.cbTaskDisabled.Enabled = False
+        Me.cbTaskDisabled.Location = New System.Drawing.Point(148, 105)
+        Me.cbTaskDisabled.Name = "cbTaskDisabled"
+        Me.cbTaskDisabled.Size = New System.Drawing.Size(166, 17)
+        Me.cbTaskDisabled.TabIndex = 33
+        Me.cbTaskDisabled.Text = "This Task Should be Enabled"
+        Me.cbTaskDisabled.UseVisualStyleBackColor = True
+        '
+        'tetaskValueName
+        '
+        Me.tetaskValueName.Location = New System.Drawing.Point(78, 76)
+        Me.tetaskValueName.Name = "tetaskValueName"
+        Me.tetaskValueName.ReadOnly = True
+        Me.tetaskValueName.Size = New System.Drawing.Size(236, 20)
+        Me.tetaskValueName.TabIndex = 32
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.Location = New System.Drawing.Point(9, 79)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(63, 13)
+        Me.Label11.TabIndex = 31
+        Me.Label11.Text = "Task name:"
+        '
+        'Label12
+        '
+        Me.Label12.AutoSize = True
+        Me.Label12.Location = New System.Drawing.Point(9, 35)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(32, 13)
+        Me.Label12.TabIndex = 29
+        Me.Label12.Text = "Path:"
+        '
+        'teTaskItemName
+        '
+        Me.teTaskItemName.Location = New System.Drawing.Point(76, 6)
+        Me.teTaskItemName.Name = "teTaskItemName"
+        Me.teTaskItemName.ReadOnly = True
+        Me.teTaskItemName.Size = New System.Drawing.Size(238, 20)
+        Me.teTaskItemName.TabIndex = 28
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Location = New System.Drawing.Point(9, 9)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(61, 13)
+        Me.Label13.TabIndex = 27
+        Me.Label13.Text = "Item Name:"
+        '
+        'tpDetails
+        '
+        Me.tpDetails.Controls.Add(Me.teDetails)
+        Me.tpDetails.Location = New System.Drawing.Point(4, 22)
+        Me.tpDetails.Name = "tpDetails"
+        Me.tpDetails.Padding = New System.Windows.Forms.Padding(3)
+        Me.tpDetails.Size = New System.Drawing.Size(329, 167)
+        Me.tpDetails.TabIndex = 0
+        Me.tpDetails.Text = "Details:"
+        Me.tpDetails.UseVisualStyleBackColor = True
+        '
+        'teDetails
+        '
+        Me.teDetails.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.teDetails.Enabled = False
+        Me.teDetails.Location = New System.Drawing.Point(3, 3)
+        Me.teDetails.Multiline = True
+        Me.teDetails.Name = "teDetails"
+        Me.teDetails.Size = New System.Drawing.Size(323, 161)
+        Me.teDetails.TabIndex = 3
+        '
+        'teiniExpectedValue
+        '
+        Me.teiniExpectedValue.Location = New System.Drawing.Point(162, 141)
+        Me.teiniExpectedValue.Name = "teiniExpectedValue"
+        Me.teiniExpectedValue.ReadOnly = True
+        Me.teiniExpectedValue.Size = New System.Drawing.Size(152, 20)
+        Me.teiniExpectedValue.TabIndex = 47
+        '
+        'Label16
+        '
+        Me.Label16.AutoSize = True
+        Me.Label16.Location = New System.Drawing.Point(72, 144)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(84, 13)
+        Me.Label16.TabIndex = 46
+        Me.Label16.Text = "Expected value:"
+        '
+        'teiniValueName
+        '
+        Me.teiniValueName.Location = New System.Drawing.Point(162, 115)
+        Me.teiniValueName.Name = "teiniValueName"
+        Me.teiniValueName.ReadOnly = True
+        Me.teiniValueName.Size = New System.Drawing.Size(152, 20)
+        Me.teiniValueName.TabIndex = 45
+        '
+        'Label17
+        '
+        Me.Label17.AutoSize = True
+        Me.Label17.Location = New System.Drawing.Point(96, 92)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Size = New System.Drawing.Size(60, 13)
+        Me.Label17.TabIndex = 44
+        Me.Label17.Text = "Ini Section:"
+        '
+        'teINISection
+        '
+        Me.teINISection.Location = New System.Drawing.Point(162, 89)
+        Me.teINISection.Name = "teINISection"
+        Me.teINISection.ReadOnly = True
+        Me.teINISection.Size = New System.Drawing.Size(152, 20)
+        Me.teINISection.TabIndex = 43
+        '
+        'Label18
+        '
+        Me.Label18.AutoSize = True
+        Me.Label18.Location = New System.Drawing.Point(90, 118)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(66, 13)
+        Me.Label18.TabIndex = 42
+        Me.Label18.Text = "Value name:"
+        '
+        'teiniPath
+        '
+        Me.teiniPath.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.teiniPath.Location = New System.Drawing.Point(47, 32)
+        Me.teiniPath.Multiline = True
+        Me.teiniPath.Name = "teiniPath"
+        Me.teiniPath.ReadOnly = True
+        Me.teiniPath.Size = New System.Drawing.Size(267, 51)
+        Me.teiniPath.TabIndex = 41
+        '
+        'Label19
+        '
+        Me.Label19.AutoSize = True
+        Me.Label19.Location = New System.Drawing.Point(9, 35)
+        Me.Label19.Name = "Label19"
+        Me.Label19.Size = New System.Drawing.Size(32, 13)
+        Me.Label19.TabIndex = 40
+        Me.Label19.Text = "Path:"
+        '
+        'teiniName
+        '
+        Me.teiniName.Location = New System.Drawing.Point(76, 6)
+        Me.teiniName.Name = "teiniName"
+        Me.teiniName.ReadOnly = True
+        Me.teiniName.Size = New System.Drawing.Size(238, 20)
+        Me.teiniName.TabIndex = 39
+        '
+        'Label20
+        '
+        Me.Label20.AutoSize = True
+        Me.Label20.Location = New System.Drawing.Point(9, 9)
+        Me.Label20.Name = "Label20"
+        Me.Label20.Size = New System.Drawing.Size(61, 13)
+        Me.Label20.TabIndex = 38
+        Me.Label20.Text = "Item Name:"
+        '
+        'frmMain
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1009, 400)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.lvRules)
+        Me.Controls.Add(Me.MenuStrip1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MainMenuStrip = Me.MenuStrip1
+        Me.Name = "frmMain"
+        Me.Text = "BPA Viewer"
+        Me.CMSLV.ResumeLayout(False)
+        Me.MenuStrip1.ResumeLayout(False)
+        Me.MenuStrip1.PerformLayout()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.tcDetails.ResumeLayout(False)
+        Me.tpService.ResumeLayout(False)
+        Me.tpService.PerformLayout()
+        Me.tpRegistry.ResumeLayout(False)
+        Me.tpRegistry.PerformLayout()
+        Me.tpIni.ResumeLayout(False)
+        Me.tpIni.PerformLayout()
+        Me.tpTask.ResumeLayout(False)
+        Me.tpTask.PerformLayout()
+        Me.tpDetails.ResumeLayout(False)
+        Me.tpDetails.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents lvRules As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadBPAToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddRuleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddRegistryItemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddServiceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddINIToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddTaskToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OFD As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SFD As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents CMSLV As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents RemoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TeDescription As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents tcDetails As System.Windows.Forms.TabControl
+    Friend WithEvents tpService As System.Windows.Forms.TabPage
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents CBEServiceStatus As System.Windows.Forms.ComboBox
+    Friend WithEvents teServiceValueName As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents CBEServiceStartup As System.Windows.Forms.ComboBox
+    Friend WithEvents teSVCItemName As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents tpRegistry As System.Windows.Forms.TabPage
+    Friend WithEvents teRegItemName As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents teRegExpectedValue As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents teREGValueName As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents teREGPath As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cbREGType As System.Windows.Forms.ComboBox
+    Friend WithEvents tpIni As System.Windows.Forms.TabPage
+    Friend WithEvents tpTask As System.Windows.Forms.TabPage
+    Friend WithEvents teTaskPath As System.Windows.Forms.TextBox
+    Friend WithEvents cbTaskDisabled As System.Windows.Forms.CheckBox
+    Friend WithEvents tetaskValueName As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents teTaskItemName As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents tpDetails As System.Windows.Forms.TabPage
+    Friend WithEvents teDetails As System.Windows.Forms.TextBox
+    Friend WithEvents teiniExpectedValue As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents teiniValueName As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents teINISection As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents teiniPath As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents teiniName As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+
+End Class
