@@ -54,14 +54,14 @@ Public Module ServiceChecks
             ' The switch is on the actual mode; each branch fails when the rule wants any other
             ' mode and records the actual one.
             Select Case result
-                Case BPA.Types.ENUMS.ServiceStartup.AutoStart
-                    If bparule.ServiceStartMode <> BPA.Types.ENUMS.ServiceStartup.AutoStart Then
+                Case BPA.Types.ENUMS.ServiceStartup.Auto
+                    If bparule.ServiceStartMode <> BPA.Types.ENUMS.ServiceStartup.Auto Then
                         bparule.ActualValue = result.ToString
                         bparule.extendeddetails = "Service is set to auto start"
                         Return False
                     End If
-                Case BPA.Types.ENUMS.ServiceStartup.AutoStartDelayed
-                    If bparule.ServiceStartMode <> BPA.Types.ENUMS.ServiceStartup.AutoStartDelayed Then
+                Case BPA.Types.ENUMS.ServiceStartup.AutoDelay
+                    If bparule.ServiceStartMode <> BPA.Types.ENUMS.ServiceStartup.AutoDelay Then
                         bparule.ActualValue = result.ToString
                         bparule.extendeddetails = "Service is set to auto (delayed) start"
                         Return False
@@ -148,13 +148,13 @@ Public Module ServiceChecks
             End If
 
             Select Case result
-                Case BPA.Types.ENUMS.ServiceStartup.AutoStart
-                    If bparule.ServiceStartMode <> BPA.Types.ENUMS.ServiceStartup.AutoStart Then
+                Case BPA.Types.ENUMS.ServiceStartup.Auto
+                    If bparule.ServiceStartMode <> BPA.Types.ENUMS.ServiceStartup.Auto Then
                         bparule.extendeddetails = "Service is set to auto start"
                         Return False
                     End If
-                Case BPA.Types.ENUMS.ServiceStartup.AutoStartDelayed
-                    If bparule.ServiceStartMode <> BPA.Types.ENUMS.ServiceStartup.AutoStartDelayed Then
+                Case BPA.Types.ENUMS.ServiceStartup.AutoDelay
+                    If bparule.ServiceStartMode <> BPA.Types.ENUMS.ServiceStartup.AutoDelay Then
                         bparule.extendeddetails = "Service is set to auto (delayed) start"
                         Return False
                     End If
@@ -192,9 +192,9 @@ Public Module ServiceChecks
                     ' DelayedAutoStart is consulted only when Start is 2; if absent it counts as
                     ' False.
                     If CBool(subkey.GetValue("DelayedAutoStart", False)) Then
-                        i = ENUMS.ServiceStartup.AutoStartDelayed
+                        i = ENUMS.ServiceStartup.AutoDelay
                     Else
-                        i = ENUMS.ServiceStartup.AutoStart
+                        i = ENUMS.ServiceStartup.Auto
                     End If
                     Return True
                 Case 3
@@ -221,21 +221,19 @@ Public Module ServiceChecks
             Dim rootkey As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
             Dim subkey As RegistryKey = rootkey.OpenSubKey("SYSTEM\CurrentControlSet\services\" & BPARule.ItemName, True)
             Select Case BPARule.ServiceStartMode
-                Case BPA.Types.ENUMS.ServiceStartup.AutoStart
-                    ' Registry value names are case-insensitive, so "start" overwrites the
-                    ' existing "Start" value.
-                    subkey.SetValue("start", 2, RegistryValueKind.DWord)
+                Case BPA.Types.ENUMS.ServiceStartup.Auto
+                    subkey.SetValue("Start", 2, RegistryValueKind.DWord)
                     ' DelayedAutoStart is written to 0 for every non-delayed mode so a later read
                     ' of Start = 2 is not reported as delayed.
                     subkey.SetValue("DelayedAutoStart", 0, RegistryValueKind.DWord)
-                Case BPA.Types.ENUMS.ServiceStartup.AutoStartDelayed
-                    subkey.SetValue("start", 2, RegistryValueKind.DWord)
+                Case BPA.Types.ENUMS.ServiceStartup.AutoDelay
+                    subkey.SetValue("Start", 2, RegistryValueKind.DWord)
                     subkey.SetValue("DelayedAutoStart", 1, RegistryValueKind.DWord)
                 Case BPA.Types.ENUMS.ServiceStartup.Disabled
-                    subkey.SetValue("start", 4, RegistryValueKind.DWord)
+                    subkey.SetValue("Start", 4, RegistryValueKind.DWord)
                     subkey.SetValue("DelayedAutoStart", 0, RegistryValueKind.DWord)
                 Case BPA.Types.ENUMS.ServiceStartup.Manual
-                    subkey.SetValue("start", 3, RegistryValueKind.DWord)
+                    subkey.SetValue("Start", 3, RegistryValueKind.DWord)
                     subkey.SetValue("DelayedAutoStart", 0, RegistryValueKind.DWord)
                 Case Else
                     Throw New Exception("Unexpected value in starttype")

@@ -4,7 +4,7 @@ Public Class Translations
             Case BPA.Types.ENUMS.BPARuleType.Service
                 ' Service rules show only the required run state, not the startup mode.
                 Return bparule.ServiceStatus.ToString
-            Case BPA.Types.ENUMS.BPARuleType.Task
+            Case BPA.Types.ENUMS.BPARuleType.ScheduledTask
                 ' Task rules store the expected state as a Boolean, so it is rendered as Enabled
                 ' or Disabled.
                 If bparule.ScheduledTaskState = True Then
@@ -25,11 +25,11 @@ Public Class Translations
                 Return "INI Setting"
             Case BPA.Types.ENUMS.BPARuleType.RegistryDWORD
                 Return "Registry DWORD"
-            Case BPA.Types.ENUMS.BPARuleType.RegistryExpandString
+            Case BPA.Types.ENUMS.BPARuleType.RegistryExpandableString
                 Return "Registry Expand String"
             Case BPA.Types.ENUMS.BPARuleType.RegistryString
                 Return "Registry String"
-            Case BPA.Types.ENUMS.BPARuleType.Task
+            Case BPA.Types.ENUMS.BPARuleType.ScheduledTask
                 Return "Scheduled Task"
             Case BPA.Types.ENUMS.BPARuleType.Service
                 Return "Service"

@@ -146,9 +146,9 @@ Public Class frmAnalyzerMain
                 ' Indexes follow the order of the entries in CBEServiceStartup.Items; the same
                 ' holds for the status and registry type combos below.
                 Select Case item.ServiceStartMode
-                    Case ServiceStartup.Automatic
+                    Case ServiceStartup.Auto
                         CBEServiceStartup.SelectedIndex = 0
-                    Case ServiceStartup.AutomaticDelayed
+                    Case ServiceStartup.AutoDelay
                         CBEServiceStartup.SelectedIndex = 1
                     Case ServiceStartup.Disabled
                         CBEServiceStartup.SelectedIndex = 3
@@ -161,21 +161,21 @@ Public Class frmAnalyzerMain
                     Case ServiceStatus.Stopped
                         CBEServiceStatus.SelectedIndex = 1
                 End Select
-            Case BPARuleType.KeyValueExistsDWord, BPARuleType.RegKeyExists, BPARuleType.RegKeyValueExistsString
+            Case BPARuleType.RegistryDword, BPARuleType.RegistryString, BPARuleType.RegistryExpandableString
                 tcDetails.SelectedTab = tpRegistry
                 teRegItemName.Text = item.Name
                 teREGPath.Text = item.Path
                 Select Case item.type
-                    Case BPARuleType.KeyValueExistsDWord
+                    Case BPARuleType.RegistryDword
                         cbREGType.SelectedIndex = 2
-                    Case BPARuleType.RegKeyExists
+                    Case BPARuleType.RegistryString
                         cbREGType.SelectedIndex = 0
-                    Case BPARuleType.RegKeyValueExistsString
+                    Case BPARuleType.RegistryExpandableString
                         cbREGType.SelectedIndex = 1
                 End Select
                 teREGValueName.Text = item.ItemName
                 teRegExpectedValue.Text = item.ExpectedValue
-            Case BPARuleType.Task
+            Case BPARuleType.ScheduledTask
                 tcDetails.SelectedTab = tpTask
                 teTaskItemName.Text = item.Name
                 teTaskPath.Text = item.Path
@@ -213,16 +213,15 @@ Public Class frmAnalyzerMain
                     Case BPARuleType.IniSetting
                         lvi.SubItems.Add(item.ExpectedValue)
                         result = INI.GetINIValue(item)
-                    Case BPARuleType.KeyValueExistsDWord, BPARuleType.RegKeyExists, BPARuleType.RegKeyValueExistsString
+                    Case BPARuleType.RegistryDword, BPARuleType.RegistryString, BPARuleType.RegistryExpandableString
                         lvi.SubItems.Add(item.ExpectedValue)
                         result = Reg.GetRegvalue(item)
                     Case BPARuleType.Service
                         lvi.SubItems.Add(item.ServiceStartMode.ToString & " - " & item.ServiceStatus.ToString)
-                        result = svc.GetServiceStatus(item)
-                    Case BPARuleType.Task
+                        result = ServiceChecks.GetServiceStatus(item)
+                    Case BPARuleType.ScheduledTask
                         lvi.SubItems.Add(item.ScheduledTaskState)
-                        result = task.GetTaskStatus(item)
-                    Case BPARuleType.Regvaluemissing
+                        result = TaskChecks.GetTaskStatus(item)
                 End Select
             Catch ex As Exception
                 ' A check that throws counts as not passed; canbefixed then decides whether it
@@ -372,22 +371,22 @@ Public Class frmAnalyzerMain
             If (i.Checked) AndAlso (i.ImageIndex <> 0) Then
                 Dim b As BPARule = CType(i.Tag, BPARule)
                 Select Case b.type
-                    Case BPARuleType.KeyValueExistsDWord, BPARuleType.RegKeyExists, BPARuleType.RegKeyValueExistsString
+                    Case BPARuleType.RegistryDword, BPARuleType.RegistryString, BPARuleType.RegistryExpandableString
                         itemresult = Reg.SetRegValue(b)
                         If Not itemresult Then
                             Dialogs.RaiseMsgBox("BP Analyzer", "Failed to set: " & b.Name & " - " & b.extendeddetails, 2, False, Nothing)
                         Else
                             If Not fixresult Then fixresult = True
                         End If
-                    Case BPARuleType.Task
-                        itemresult = task.SetTaskStatus(b)
+                    Case BPARuleType.ScheduledTask
+                        itemresult = TaskChecks.SetTaskStatus(b)
                         If Not itemresult Then
                             Dialogs.RaiseMsgBox("BP Analyzer", "Failed to set: " & b.Name & " - " & b.extendeddetails, 2, False, Nothing)
                         Else
                             If Not fixresult Then fixresult = True
                         End If
                     Case BPARuleType.Service
-                        itemresult = svc.SetServiceStatus(b)
+                        itemresult = ServiceChecks.SetServiceStatus(b)
                         If Not itemresult Then
                             Dialogs.RaiseMsgBox("BP Analyzer", "Failed to set: " & b.Name & " - " & b.extendeddetails, 2, False, Nothing)
                         Else

@@ -60,7 +60,7 @@ Public Class AddINI
         ' A failed check leaves the dialog open with no message.
         If validatesave() Then
             Dim newBpa As New BPARule
-            newBpa.type = ENUMS.BPARuleType.INI
+            newBpa.type = ENUMS.BPARuleType.INISetting
             newBpa.ItemName = Me.teValueName.Text
             newBpa.Description = Me.TeDescription.Text
             newBpa.iniSection = Me.teINISection.Text

@@ -54,11 +54,11 @@ Public Class AddRegistry
             Select Case cbType.SelectedIndex
 
                 Case = 0
-                    bpa.type = ENUMS.BPARuleType.RegTypeExpString
+                    bpa.type = ENUMS.BPARuleType.RegistryString
                 Case = 1
-                    bpa.type = ENUMS.BPARuleType.RegTypeString
+                    bpa.type = ENUMS.BPARuleType.RegistryExpandableString
                 Case = 2
-                    bpa.type = ENUMS.BPARuleType.RegTypeDword
+                    bpa.type = ENUMS.BPARuleType.RegistryDword
 
             End Select
 
@@ -92,11 +92,11 @@ Public Class AddRegistry
             teExpectedValue.Text = PassBackBPA.ExpectedValue
             Select Case PassBackBPA.type
 
-                Case ENUMS.BPARuleType.RegTypeExpString
+                Case ENUMS.BPARuleType.RegistryString
                     cbType.SelectedIndex = 0
-                Case ENUMS.BPARuleType.RegTypeString
+                Case ENUMS.BPARuleType.RegistryExpandableString
                     cbType.SelectedIndex = 1
-                Case ENUMS.BPARuleType.RegTypeDword
+                Case ENUMS.BPARuleType.RegistryDword
                     cbType.SelectedIndex = 2
 
             End Select

@@ -28,9 +28,9 @@ Public Class AddService
                 ' Manual, Disabled. Reordering the list breaks this mapping and the one in
                 ' sbSave_Click.
                 Select Case PassBackBPA.ServiceStartMode
-                    Case ENUMS.ServiceStartup.Automatic
+                    Case ENUMS.ServiceStartup.Auto
                         CBEStartup.SelectedIndex = 0
-                    Case ENUMS.ServiceStartup.AutomaticDelayed
+                    Case ENUMS.ServiceStartup.AutoDelay
                         CBEStartup.SelectedIndex = 1
                     Case ENUMS.ServiceStartup.Manual
                         CBEStartup.SelectedIndex = 2
@@ -43,7 +43,7 @@ Public Class AddService
                 End Select
 
                 Select Case PassBackBPA.ServiceStatus
-                    Case ENUMS.ServiceStatus.Started
+                    Case ENUMS.ServiceStatus.running
                         CBEStatus.SelectedIndex = 0
                     Case ENUMS.ServiceStatus.Stopped
                         CBEStatus.SelectedIndex = 1
@@ -71,12 +71,12 @@ Public Class AddService
             bparule.Description = TeDescription.Text
             bparule.Name = teName.Text
             bparule.ItemName = teValueName.Text
-            bparule.type = ENUMS.BPARuleType.ServiceCheck
+            bparule.type = ENUMS.BPARuleType.Service
             Select Case CBEStartup.SelectedIndex()
                 Case 0
-                    bparule.ServiceStartMode = ENUMS.ServiceStartup.Automatic
+                    bparule.ServiceStartMode = ENUMS.ServiceStartup.Auto
                 Case 1
-                    bparule.ServiceStartMode = ENUMS.ServiceStartup.AutomaticDelayed
+                    bparule.ServiceStartMode = ENUMS.ServiceStartup.AutoDelay
                 Case 2
                     bparule.ServiceStartMode = ENUMS.ServiceStartup.Manual
                 Case 3
@@ -84,7 +84,7 @@ Public Class AddService
             End Select
             Select Case CBEStatus.SelectedIndex
                 Case 0
-                    bparule.ServiceStatus = ENUMS.ServiceStatus.Started
+                    bparule.ServiceStatus = ENUMS.ServiceStatus.running
                 Case 1
                     bparule.ServiceStatus = ENUMS.ServiceStatus.Stopped
             End Select

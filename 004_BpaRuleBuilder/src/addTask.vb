@@ -50,6 +50,7 @@ Public Class addTask
     End Sub
 
     Private Sub sbSave_Click(sender As Object, e As EventArgs) Handles sbSave.Click
+        If Not validatesave() Then Exit Sub
         Dim myBPA = New BPA.Types.BPARule
         myBPA.type = BPA.Types.ENUMS.BPARuleType.SCHEDULEDTASK
         myBPA.ItemName = teValueName.Text

@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports BPA.Utils
 Public Class frmMain
     'Global dataset of BPAs
-    Public GlobalBPAList As BPARuleSet
+    Public GlobalBPAList As New BPARuleSet
     Private sortcolumn As Integer = -1
 
     ''' <summary>
@@ -167,28 +167,28 @@ Public Class frmMain
             ' - Load the Item
 
             Select Case oBPA.type
-                Case BPARuleType.REGDWORD, BPARuleType.REGSTRING, BPARuleType.REGEXPANDSTRING
+                Case BPARuleType.RegistryDword, BPARuleType.RegistryString, BPARuleType.RegistryExpandableString
                     Dim oReg As New AddRegistry
                     oReg.isEdit = True
                     oReg.PassBackBPA = oBPA
                     oReg.Show()
                     AddHandler oReg.FormClosing, AddressOf Me.DialogClosing
                     lvRules.SelectedItems.Clear()
-                Case BPARuleType.SVC
+                Case BPARuleType.Service
                     Dim oService As New AddService
                     oService.isEdit = True
                     oService.PassBackBPA = oBPA
                     oService.Show()
                     AddHandler oService.FormClosing, AddressOf Me.DialogClosing
                     lvRules.SelectedItems.Clear()
-                Case BPARuleType.INIVALUE
+                Case BPARuleType.INISetting
                     Dim oini As New AddINI
                     oini.isEdit = True
                     oini.PassBackBPA = oBPA
                     oini.Show()
                     AddHandler oini.FormClosing, AddressOf Me.DialogClosing
                     lvRules.SelectedItems.Clear()
-                Case BPARuleType.TASK
+                Case BPARuleType.ScheduledTask
                     Dim otask As New addTask
                     otask.isEdit = True
                     otask.PassBackBPA = oBPA
@@ -357,53 +357,53 @@ Public Class frmMain
 
             'display element information for editing 
             Select Case oBPA.type
-                Case BPARuleType.SVC
+                Case BPARuleType.Service
                     Me.tcDetails.SelectedTab = Me.tpService
                     Me.teSVCItemName.Text = oBPA.Name
                     Me.teServiceValueName.Text = oBPA.ItemName
                     Select Case oBPA.ServiceStartMode
                         Case ServiceStartup.DISABLED
-                            Me.CBEServiceStartup.SelectedIndex = 0
-                        Case ServiceStartup.AUTOSTART
-                            Me.CBEServiceStartup.SelectedIndex = 1
-                        Case ServiceStartup.DELAYEDAUTO
                             Me.CBEServiceStartup.SelectedIndex = 3
-                        Case ServiceStartup.MANUALSTART
+                        Case ServiceStartup.Auto
+                            Me.CBEServiceStartup.SelectedIndex = 0
+                        Case ServiceStartup.AutoDelay
+                            Me.CBEServiceStartup.SelectedIndex = 1
+                        Case ServiceStartup.Manual
                             Me.CBEServiceStartup.SelectedIndex = 2
                     End Select
 
                     ' Indexes follow the combo items: started, stopped.
                     Select Case oBPA.ServiceStatus
-                        Case ServiceStatus.STARTED
+                        Case ServiceStatus.running
                             Me.CBEServiceStatus.SelectedIndex = 0
                         Case ServiceStatus.STOPPED
                             Me.CBEServiceStatus.SelectedIndex = 1
                     End Select
 
                     'display information for editing
-                Case BPARuleType.REGDWORD, BPARuleType.REGSTRING, BPARuleType.REGEXPANDSTRING
+                Case BPARuleType.RegistryDword, BPARuleType.RegistryString, BPARuleType.RegistryExpandableString
                     Me.tcDetails.SelectedTab = Me.tpRegistry
                     Me.teRegItemName.Text = oBPA.Name
                     Me.teREGPath.Text = oBPA.Path
                     ' Indexes follow the combo items: String, Expandable String, Dword.
                     Select Case oBPA.type
-                        Case BPARuleType.REGDWORD
+                        Case BPARuleType.RegistryDword
                             Me.cbREGType.SelectedIndex = 2
-                        Case BPARuleType.REGSTRING
+                        Case BPARuleType.RegistryString
                             Me.cbREGType.SelectedIndex = 0
-                        Case BPARuleType.REGEXPANDSTRING
+                        Case BPARuleType.RegistryExpandableString
                             Me.cbREGType.SelectedIndex = 1
                     End Select
                     Me.teREGValueName.Text = oBPA.ItemName
                     Me.teRegExpectedValue.Text = oBPA.ExpectedValue
 
-                Case BPARuleType.TASK
+                Case BPARuleType.ScheduledTask
                     Me.tcDetails.SelectedTab = Me.tpTask
                     Me.teTaskItemName.Text = oBPA.Name
                     Me.teTaskPath.Text = oBPA.Path
                     Me.tetaskValueName.Text = oBPA.ItemName
                     Me.cbTaskDisabled.Checked = oBPA.ScheduledTaskState
-                Case BPARuleType.INIVALUE
+                Case BPARuleType.INISetting
                     Me.tcDetails.SelectedTab = Me.tpIni
                     Me.teiniName.Text = oBPA.Name
                     Me.teiniPath.Text = oBPA.Path
