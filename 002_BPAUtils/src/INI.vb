@@ -64,8 +64,8 @@ Public Module INI
     End Function
 
     ''' <summary>
-    ''' Returns the index of the key's line in the first section of that name, or -1. sectionend is
-    ''' the index after the section's last non-blank line, or -1 when there is no such section.
+    ''' Returns the index of the key's line in the section, or -1. sectionend is the index after the
+    ''' section's last non-blank line, or -1 when there is no such section.
     ''' </summary>
     Private Function FindKey(ByVal lines As List(Of String), ByVal section As String, ByVal key As String, ByRef sectionend As Integer) As Integer
         Dim insection As Boolean = False
@@ -73,7 +73,6 @@ Public Module INI
         For i As Integer = 0 To lines.Count - 1
             Dim line As String = lines(i).Trim
             If line.StartsWith("[") AndAlso line.EndsWith("]") Then
-                If insection Then Exit For
                 insection = String.Equals(line.Substring(1, line.Length - 2).Trim, section, StringComparison.OrdinalIgnoreCase)
                 If insection Then sectionend = i + 1
             ElseIf insection AndAlso line.Length > 0 Then
