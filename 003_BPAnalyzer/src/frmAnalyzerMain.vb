@@ -490,7 +490,9 @@ Public Class frmAnalyzerMain
     ''' </summary>
     Private Sub OpenRuleBuilderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenRuleBuilderToolStripMenuItem.Click
         If IO.File.Exists(My.Application.Info.DirectoryPath & "\bparulebuilder.exe") Then
-            Shell(My.Application.Info.DirectoryPath & "\bparulebuilder.exe", AppWinStyle.NormalFocus, False)
+            ' Path.Combine gives the path with this system's separator, which Mono needs to start the
+            ' builder from its own folder.
+            Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, "bparulebuilder.exe"), AppWinStyle.NormalFocus, False)
             Exit Sub
         End If
     End Sub
