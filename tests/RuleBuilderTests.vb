@@ -107,6 +107,26 @@ Public Class RuleBuilderTests
     End Sub
 
     <Fact>
+    Public Sub RulesLoadedWithoutUUIDAreSelectedAndEditedByTheirOwnRow()
+        Dim first As BPARule = NewRule(BPARuleType.RegistryDword, "First", "HKLM\Software\Demo", "One", "1")
+        Dim second As BPARule = NewRule(BPARuleType.RegistryDword, "Second", "HKLM\Software\Demo", "Two", "2")
+        first.UUID = Nothing
+        second.UUID = Nothing
+        Using builder As New frmMain
+            builder.Show()
+            LoadRules(builder, SaveRuleSet(first, second))
+            builder.lvRules.Items(1).Selected = True
+            Assert.Equal("Second", builder.teRegItemName.Text)
+            Dim editor As AddRegistry = OpenDialog(Of AddRegistry)(Sub() CallPrivate(builder.lvRules, "OnDoubleClick", EventArgs.Empty))
+            Assert.Equal("Second", editor.teName.Text)
+            editor.teName.Text = "Renamed"
+            editor.sbSave.PerformClick()
+            Assert.Equal({"First", "Renamed"}, RowNames(builder))
+            Assert.Equal({"First", "Renamed"}, builder.GlobalBPAList.RuleSet.Select(Function(rule) rule.Name))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SelectingARowShowsTheRuleAndThePageForItsType()
         Dim service As BPARule = NewRule(BPARuleType.Service, "Service", item:="demo")
         service.ServiceStartMode = ServiceStartup.AutoDelay

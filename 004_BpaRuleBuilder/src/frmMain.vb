@@ -250,6 +250,10 @@ Public Class frmMain
         Me.lvRules.Items.Clear()
         'Rules are added by add item methods, this XML is saved and reloaded from memory
         For Each rule In GlobalRuleSet.RuleSet
+            ' A rule without a UUID gets a new one, so its row's Tag matches only this rule.
+            If rule.UUID Is Nothing Then
+                rule.UUID = Guid.NewGuid.ToString
+            End If
             Dim Oldrule As New ListViewItem
             Oldrule.Text = rule.Name
             Oldrule.Tag = rule.UUID
