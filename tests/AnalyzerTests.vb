@@ -67,6 +67,13 @@ Public Class AnalyzerTests
             Assert.Equal({"BPAAnalyzer"}, MessageBoxTitles(Sub() CallPrivate(analyzer, "LoadBPAfile", ini & ".missing")))
             Assert.Equal({"BPA Analyzer"}, MessageBoxTitles(Sub() CallPrivate(analyzer, "LoadBPAfile", ini)))
             Assert.Empty(analyzer.lvRules.Items)
+            ' A second file while the first is still being checked is refused; the check goes on.
+            Dim rules As String = SaveRuleSet(EveryRuleType())
+            WaitForChecks(analyzer, Sub() Assert.Equal({"BPA Analyzer"}, MessageBoxTitles(Sub()
+                                                                                              CallPrivate(analyzer, "LoadBPAfile", rules)
+                                                                                              CallPrivate(analyzer, "LoadBPAfile", rules)
+                                                                                          End Sub)))
+            Assert.Equal(7, analyzer.lvRules.Items.Count)
         End Using
     End Sub
 

@@ -103,6 +103,13 @@ Public Class RuleBuilderTests
             Assert.Equal({"Renamed", "Task"}, builder.GlobalBPAList.RuleSet.Select(Function(rule) rule.Name))
             Assert.Equal(registry.UUID, builder.GlobalBPAList.RuleSet(0).UUID)
             Assert.Equal(BPARuleType.RegistryExpandableString, builder.GlobalBPAList.RuleSet(0).type)
+            ' An editor whose rule is removed while it is open replaces nothing when saved.
+            builder.lvRules.Items(0).Selected = True
+            editor = OpenDialog(Of AddRegistry)(Sub() CallPrivate(builder.lvRules, "OnDoubleClick", EventArgs.Empty))
+            builder.lvRules.Items(0).Selected = True
+            builder.RemoveToolStripMenuItem.PerformClick()
+            Assert.Equal({"BPA Editor"}, MessageBoxTitles(AddressOf editor.sbSave.PerformClick))
+            Assert.Equal({"Task"}, builder.GlobalBPAList.RuleSet.Select(Function(rule) rule.Name))
         End Using
     End Sub
 

@@ -325,6 +325,12 @@ Public Class frmAnalyzerMain
     End Sub
     Private Sub LoadBPAfile(ByVal filepath As String)
         Dim loaded As Boolean = False
+        ' RunWorkerAsync throws while the worker is still running, so no file is loaded during a
+        ' check; the running check keeps its rule set.
+        If Me.bgProcess.IsBusy Then
+            Dialogs.RaiseMsgBox("BPA Analyzer", "A check is still running; load the file again when it has finished", 1, False, Nothing)
+            Exit Sub
+        End If
         If Not File.Exists(filepath) Then
             Dialogs.RaiseMsgBox("BPAAnalyzer", "A file name was passed via the command line, but the file was not found", 2, False, Nothing)
         Else

@@ -28,8 +28,10 @@ Public Class frmMain
                 i = i + 1
             Next
             ' Assigning the loop variable does not change the list. This indexed write is what
-            ' replaces the stored rule.
-            GlobalBPAList.RuleSet.Item(i) = bpa
+            ' replaces the stored rule. When no rule has the UUID (it was removed, or another
+            ' profile was loaded, while its editor was open), i is past the end and nothing is
+            ' replaced.
+            If i < GlobalBPAList.RuleSet.Count Then GlobalBPAList.RuleSet.Item(i) = bpa
         Else
             GlobalBPAList.RuleSet.Add(bpa)
         End If
@@ -48,7 +50,7 @@ Public Class frmMain
                     Exit For
                 End If
             Next
-            ' The rule set was already updated above, so only the row keeps its old values here.
+            ' The row goes with its rule, so no row means the edit has nothing to replace.
             If oedit Is Nothing Then
                 Dialogs.RaiseMsgBox("BPA Editor", "Could not find an edititem to update", 1, False, 0)
                 bErrored = True
