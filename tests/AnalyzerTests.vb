@@ -20,8 +20,8 @@ Public Class AnalyzerTests
     End Sub
 
     ''' <summary>
-    ''' One rule of every type: the first passes, the File rule and the task in a missing folder
-    ''' can't be fixed, the rest fail and can be fixed (the missing service only in name).
+    ''' One rule of every type: the first passes, the File rule, the missing service and the task in
+    ''' a missing folder can't be fixed, the rest fail and can be fixed.
     ''' </summary>
     Private Function EveryRuleType() As BPARule()
         Dim service As BPARule = NewRule(BPARuleType.Service, "Service missing", item:="bpatest" & Guid.NewGuid.ToString("N"))
@@ -54,8 +54,8 @@ Public Class AnalyzerTests
         Using analyzer As New frmAnalyzerMain
             LoadRules(analyzer, file)
             Assert.Equal(rules.Select(AddressOf Describe), analyzer.bl.RuleSet.Select(AddressOf Describe))
-            Assert.Equal({0, 2, 2, 1, 2, 2, 1}, RowImages(analyzer.lvRules))
-            Assert.Equal("Total Items: (5) - Items Passed: (1) - Items Failed: (4)", analyzer.TSStatus.Text)
+            Assert.Equal({0, 2, 2, 1, 1, 2, 1}, RowImages(analyzer.lvRules))
+            Assert.Equal("Total Items: (4) - Items Passed: (1) - Items Failed: (3)", analyzer.TSStatus.Text)
         End Using
     End Sub
 
@@ -99,12 +99,14 @@ Public Class AnalyzerTests
     <Fact>
     Public Sub ApplyFixesTheCheckedRowsReportsEachFailureAndRefreshes()
         Using analyzer As New frmAnalyzerMain
-            LoadRules(analyzer, SaveRuleSet(EveryRuleType()))
+            Dim rules As BPARule() = EveryRuleType()
+            rules(0).ExpectedValue = "one"
+            LoadRules(analyzer, SaveRuleSet(rules))
             analyzer.SelectFailedToolStripMenuItem.PerformClick()
             analyzer.SelectNoneToolStripMenuItem.PerformClick()
             Assert.Empty(analyzer.lvRules.CheckedItems)
             analyzer.SelectFailedToolStripMenuItem.PerformClick()
-            Assert.Equal({1, 2, 4, 5}, analyzer.lvRules.CheckedIndices.Cast(Of Integer))
+            Assert.Equal({0, 1, 2, 5}, analyzer.lvRules.CheckedIndices.Cast(Of Integer))
             ' Checking a row that can't be fixed is turned back (Mono's ListView then ignores the
             ' answer, so the ItemCheck decision is read directly).
             Dim check As New ItemCheckEventArgs(6, CheckState.Checked, CheckState.Unchecked)
@@ -112,9 +114,9 @@ Public Class AnalyzerTests
             Assert.Equal(CheckState.Unchecked, check.NewValue)
             Dim titles As List(Of String) = Nothing
             WaitForChecks(analyzer, Sub() titles = MessageBoxTitles(AddressOf analyzer.tsmiApply.PerformClick))
-            ' The service does not exist, so its fix fails and is reported.
+            ' A DWORD can't hold "one", so that fix fails and is reported.
             Assert.Equal({"BP Analyzer"}, titles)
-            Assert.Equal({0, 0, 0, 1, 2, 0, 1}, RowImages(analyzer.lvRules))
+            Assert.Equal({2, 0, 0, 1, 1, 0, 1}, RowImages(analyzer.lvRules))
         End Using
     End Sub
 
@@ -135,14 +137,14 @@ Public Class AnalyzerTests
         Using analyzer As New frmAnalyzerMain
             LoadRules(analyzer, SaveRuleSet(EveryRuleType()))
             analyzer.ShowOnlyFailedToolStripMenuItem.PerformClick()
-            Assert.Equal({2, 2, 2, 2}, RowImages(analyzer.lvRules))
+            Assert.Equal({2, 2, 2}, RowImages(analyzer.lvRules))
             analyzer.ShowNotApplicableUnfixableToolStripMenuItem.PerformClick()
-            Assert.Equal({1, 1}, RowImages(analyzer.lvRules))
+            Assert.Equal({1, 1, 1}, RowImages(analyzer.lvRules))
             analyzer.ShowALlToolStripMenuItem.PerformClick()
             Assert.Equal(7, analyzer.lvRules.Items.Count)
             File.WriteAllText(ini, "[General]" & vbLf & "Mode=On" & vbLf)
             WaitForChecks(analyzer, AddressOf analyzer.RefreshAllToolStripMenuItem.PerformClick)
-            Assert.Equal({0, 2, 2, 1, 2, 0, 1}, RowImages(analyzer.lvRules))
+            Assert.Equal({0, 2, 2, 1, 1, 0, 1}, RowImages(analyzer.lvRules))
             analyzer.ExitToolStripMenuItem.PerformClick()
             Assert.True(analyzer.IsDisposed)
         End Using

@@ -79,7 +79,7 @@ Public Class ServiceTaskTests
     Public Sub MissingServiceFailsAndItsFixFails()
         Dim rule As BPARule = NewRule(BPARuleType.Service, "Missing", item:=service & "missing")
         Assert.False(ServiceChecks.GetServiceStatus(rule))
-        Assert.StartsWith("An error Occurred while evaluating the service: Service " & service & "missing was not found", rule.extendeddetails)
+        Assert.Equal("Service is not installed", rule.extendeddetails)
         Assert.False(ServiceChecks.SetServiceStatus(rule))
     End Sub
 

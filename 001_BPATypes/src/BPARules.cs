@@ -88,10 +88,10 @@ namespace BPA.Types
     }
     public class BPARuleSet
     {
-        private BPARuleSet _platform;
+        private ENUMS.BPAPlatformType _platform;
         private List<BPARule> _RuleSet;
 
-        public BPARuleSet platform
+        public ENUMS.BPAPlatformType platform
         {
             get { return _platform; }
             set { _platform = value; }

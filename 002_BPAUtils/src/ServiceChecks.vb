@@ -7,12 +7,19 @@ Public Module ServiceChecks
     Function GetServiceStatus(ByRef bparule As BPARule) As Boolean
         ' Assumed fixable unless the service is shown to be absent; other failures leave it True.
         bparule.canbefixed = True
+        Dim service1 As ServiceController = Nothing
         Try
             Dim scName As String = bparule.ItemName
-            ' Constructing a ServiceController does not check that the service exists; a missing
-            ' service shows up as an exception when Status is read, and the Catch below reports
-            ' it.
-            Dim service1 As New ServiceController(scName)
+            ' Constructing a ServiceController does not check that the service exists; reading
+            ' Status throws InvalidOperationException for a service that is missing or can't be
+            ' opened, and service1 is then set to Nothing.
+            service1 = New ServiceController(scName)
+            Try
+                Dim status As ServiceControllerStatus = service1.Status
+            Catch ex As InvalidOperationException
+                service1.Dispose()
+                service1 = Nothing
+            End Try
 
             ' Test if service doesn't even exist or was otherwise not accessible.
             If service1 Is Nothing Then
@@ -87,14 +94,24 @@ Public Module ServiceChecks
         Catch ex As Exception
             bparule.extendeddetails = "An error Occurred while evaluating the service: " + ex.Message
             Return False
+        Finally
+            If service1 IsNot Nothing Then service1.Dispose()
         End Try
     End Function
     Function SetServiceStatus(ByRef bparule As BPARule) As Boolean
+        Dim service1 As ServiceController = Nothing
         Try
             Dim scName As String = bparule.ItemName
 
-            ' Get the service.
-            Dim service1 As New ServiceController(scName)
+            ' Get the service. Reading Status throws for a service that is missing or can't be
+            ' opened, as in GetServiceStatus.
+            service1 = New ServiceController(scName)
+            Try
+                Dim status As ServiceControllerStatus = service1.Status
+            Catch ex As InvalidOperationException
+                service1.Dispose()
+                service1 = Nothing
+            End Try
 
             ' Test if service doesn't even exist or was otherwise not accessible.
             If service1 Is Nothing Then
@@ -177,14 +194,18 @@ Public Module ServiceChecks
         Catch ex As Exception
             bparule.extendeddetails = "An error Occurred while evaluating the service: " + ex.Message
             Return False
+        Finally
+            If service1 IsNot Nothing Then service1.Dispose()
         End Try
     End Function
 
     Public Function GetServiceStartMode(bparule As BPARule, ByRef i As ServiceStartup, ByRef extendeddetails As String) As Boolean
+        Dim rootkey As RegistryKey = Nothing
+        Dim subkey As RegistryKey = Nothing
         Try
             ' Always reads the 64-bit registry view, whatever the bitness of the calling process.
-            Dim rootkey As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
-            Dim subkey As RegistryKey = rootkey.OpenSubKey("SYSTEM\CurrentControlSet\services\" & bparule.ItemName)
+            rootkey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
+            subkey = rootkey.OpenSubKey("SYSTEM\CurrentControlSet\services\" & bparule.ItemName)
             ' A missing key makes subkey Nothing and throws on GetValue; a missing Start value
             ' gives CInt(Nothing) = 0. Both end as a failure with the message in extendeddetails.
             Select Case CInt(subkey.GetValue("Start", Nothing))
@@ -210,6 +231,9 @@ Public Module ServiceChecks
         Catch ex As Exception
             extendeddetails = "Failed to get service start mode: " + ex.Message
             Return False
+        Finally
+            If subkey IsNot Nothing Then subkey.Close()
+            If rootkey IsNot Nothing Then rootkey.Close()
         End Try
     End Function
     ''' <summary>
@@ -217,9 +241,11 @@ Public Module ServiceChecks
     ''' is recorded in extendeddetails.
     ''' </summary>
     Function SetServiceAutoStartMode(ByRef BPARule As BPARule) As Boolean
+        Dim rootkey As RegistryKey = Nothing
+        Dim subkey As RegistryKey = Nothing
         Try
-            Dim rootkey As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
-            Dim subkey As RegistryKey = rootkey.OpenSubKey("SYSTEM\CurrentControlSet\services\" & BPARule.ItemName, True)
+            rootkey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
+            subkey = rootkey.OpenSubKey("SYSTEM\CurrentControlSet\services\" & BPARule.ItemName, True)
             Select Case BPARule.ServiceStartMode
                 Case BPA.Types.ENUMS.ServiceStartup.Auto
                     subkey.SetValue("Start", 2, RegistryValueKind.DWord)
@@ -242,6 +268,9 @@ Public Module ServiceChecks
         Catch ex As Exception
             BPARule.extendeddetails = "Failed to set service start mode: " + ex.Message
             Return False
+        Finally
+            If subkey IsNot Nothing Then subkey.Close()
+            If rootkey IsNot Nothing Then rootkey.Close()
         End Try
     End Function
 End Module

@@ -14,9 +14,10 @@ Public Class Validators
         lstPre.Add("hkey_users")
         ' An empty path returns False.
         If Path.ToString.Length > 0 Then
-            ' Only the start of the path is tested, case-insensitively; the rest is not examined.
+            ' Only the first segment is tested, case-insensitively, and it must be a whole hive
+            ' name; the rest is not examined.
             For Each prefix As String In lstPre
-                If Path.ToLower().StartsWith(prefix) Then
+                If Path.ToLower().Split("\"c)(0) = prefix Then
                     Return True
                 End If
             Next

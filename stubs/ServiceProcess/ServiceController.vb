@@ -13,6 +13,7 @@ Namespace Global.System.ServiceProcess
     End Enum
 
     Public Class ServiceController
+        Inherits ComponentModel.Component
         Private ReadOnly serviceName As String
 
         Public Sub New(ByVal name As String)
