@@ -10,16 +10,7 @@ Public Module ServiceChecks
         Dim service1 As ServiceController = Nothing
         Try
             Dim scName As String = bparule.ItemName
-            ' Constructing a ServiceController does not check that the service exists; reading
-            ' Status throws InvalidOperationException for a service that is missing or can't be
-            ' opened, and service1 is then set to Nothing.
-            service1 = New ServiceController(scName)
-            Try
-                Dim status As ServiceControllerStatus = service1.Status
-            Catch ex As InvalidOperationException
-                service1.Dispose()
-                service1 = Nothing
-            End Try
+            service1 = OpenService(scName)
 
             ' Test if service doesn't even exist or was otherwise not accessible.
             If service1 Is Nothing Then
@@ -103,15 +94,8 @@ Public Module ServiceChecks
         Try
             Dim scName As String = bparule.ItemName
 
-            ' Get the service. Reading Status throws for a service that is missing or can't be
-            ' opened, as in GetServiceStatus.
-            service1 = New ServiceController(scName)
-            Try
-                Dim status As ServiceControllerStatus = service1.Status
-            Catch ex As InvalidOperationException
-                service1.Dispose()
-                service1 = Nothing
-            End Try
+            ' Get the service.
+            service1 = OpenService(scName)
 
             ' Test if service doesn't even exist or was otherwise not accessible.
             If service1 Is Nothing Then
@@ -196,6 +180,22 @@ Public Module ServiceChecks
             Return False
         Finally
             If service1 IsNot Nothing Then service1.Dispose()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The controller for the service, or Nothing when it is missing or can't be opened.
+    ''' Constructing a ServiceController does not check that the service exists; reading Status
+    ''' throws InvalidOperationException then.
+    ''' </summary>
+    Private Function OpenService(ByVal scName As String) As ServiceController
+        Dim service1 As New ServiceController(scName)
+        Try
+            Dim status As ServiceControllerStatus = service1.Status
+            Return service1
+        Catch ex As InvalidOperationException
+            service1.Dispose()
+            Return Nothing
         End Try
     End Function
 
