@@ -22,13 +22,13 @@ Public Module ServiceChecks
             ' Is the service in the desired status?
             Select Case bparule.ServiceStatus
 
-                Case BPA.Types.ENUMS.ServiceStatus.Running
+                Case BPA.Types.ENUMS.ServiceStatus.running
                     If service1.Status <> ServiceControllerStatus.Running Then
                         bparule.extendeddetails = "Service is not running"
                         bparule.ActualValue = service1.Status.ToString
                         Return False
                     End If
-                Case BPA.Types.ENUMS.ServiceStatus.Stopped
+                Case BPA.Types.ENUMS.ServiceStatus.stopped
                     If service1.Status <> ServiceControllerStatus.Stopped Then
                         bparule.extendeddetails = "Service is not stopped"
                         bparule.ActualValue = service1.Status.ToString
@@ -111,7 +111,7 @@ Public Module ServiceChecks
 
             ' required service status
             Select Case bparule.ServiceStatus
-                Case BPA.Types.ENUMS.ServiceStatus.Running
+                Case BPA.Types.ENUMS.ServiceStatus.running
                     If service1.Status <> ServiceControllerStatus.Running Then
                         service1.Start()
                         ' Waits at most 30 seconds, from TimeSpan(hours, minutes, seconds) = (0,
@@ -126,7 +126,7 @@ Public Module ServiceChecks
                             Return False
                         End If
                     End If
-                Case BPA.Types.ENUMS.ServiceStatus.Stopped
+                Case BPA.Types.ENUMS.ServiceStatus.stopped
                     If service1.Status <> ServiceControllerStatus.Stopped Then
                         service1.Stop()
                         service1.WaitForStatus(ServiceControllerStatus.Stopped, New TimeSpan(0, 0, 30))

@@ -21,9 +21,9 @@ Public Class Translations
         Select Case bparule.type
             Case BPA.Types.ENUMS.BPARuleType.File
                 Return "File"
-            Case BPA.Types.ENUMS.BPARuleType.inisetting
+            Case BPA.Types.ENUMS.BPARuleType.INISetting
                 Return "INI Setting"
-            Case BPA.Types.ENUMS.BPARuleType.RegistryDWORD
+            Case BPA.Types.ENUMS.BPARuleType.RegistryDword
                 Return "Registry DWORD"
             Case BPA.Types.ENUMS.BPARuleType.RegistryExpandableString
                 Return "Registry Expand String"

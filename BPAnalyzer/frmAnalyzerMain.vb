@@ -156,9 +156,9 @@ Public Class frmAnalyzerMain
                         CBEServiceStartup.SelectedIndex = 2
                 End Select
                 Select Case item.ServiceStatus
-                    Case ServiceStatus.Running
+                    Case ServiceStatus.running
                         CBEServiceStatus.SelectedIndex = 0
-                    Case ServiceStatus.Stopped
+                    Case ServiceStatus.stopped
                         CBEServiceStatus.SelectedIndex = 1
                 End Select
             Case BPARuleType.RegistryDword, BPARuleType.RegistryString, BPARuleType.RegistryExpandableString
@@ -181,7 +181,7 @@ Public Class frmAnalyzerMain
                 teTaskPath.Text = item.Path
                 tetaskValueName.Text = item.ItemName
                 cbTaskDisabled.Checked = item.ScheduledTaskState
-            Case BPARuleType.IniSetting
+            Case BPARuleType.INISetting
                 tcDetails.SelectedTab = tpIni
                 teiniName.Text = item.Name
                 teiniPath.Text = item.Path
@@ -210,7 +210,7 @@ Public Class frmAnalyzerMain
             Dim result As Boolean = False
             Try
                 Select Case item.type
-                    Case BPARuleType.IniSetting
+                    Case BPARuleType.INISetting
                         lvi.SubItems.Add(item.ExpectedValue)
                         result = INI.GetINIValue(item)
                     Case BPARuleType.RegistryDword, BPARuleType.RegistryString, BPARuleType.RegistryExpandableString
@@ -398,7 +398,7 @@ Public Class frmAnalyzerMain
                         Else
                             If Not fixresult Then fixresult = True
                         End If
-                    Case BPARuleType.IniSetting
+                    Case BPARuleType.INISetting
                         Dim iniresult As Object = INI.SetINIvalue(b)
                         If Not iniresult Then
                             Dialogs.RaiseMsgBox("BP Analyzer", "Failed to set: " & b.Name & " - " & b.extendeddetails, 2, False, Nothing)

@@ -45,7 +45,7 @@ Public Class AddService
                 Select Case PassBackBPA.ServiceStatus
                     Case ENUMS.ServiceStatus.running
                         CBEStatus.SelectedIndex = 0
-                    Case ENUMS.ServiceStatus.Stopped
+                    Case ENUMS.ServiceStatus.stopped
                         CBEStatus.SelectedIndex = 1
                     Case Else
                         CBEStatus.SelectedIndex = -1
@@ -86,7 +86,7 @@ Public Class AddService
                 Case 0
                     bparule.ServiceStatus = ENUMS.ServiceStatus.running
                 Case 1
-                    bparule.ServiceStatus = ENUMS.ServiceStatus.Stopped
+                    bparule.ServiceStatus = ENUMS.ServiceStatus.stopped
             End Select
 
             bparule.UUID = currentUUID.ToString()

@@ -52,7 +52,7 @@ Public Class addTask
     Private Sub sbSave_Click(sender As Object, e As EventArgs) Handles sbSave.Click
         If Not validatesave() Then Exit Sub
         Dim myBPA = New BPA.Types.BPARule
-        myBPA.type = BPA.Types.ENUMS.BPARuleType.SCHEDULEDTASK
+        myBPA.type = BPA.Types.ENUMS.BPARuleType.ScheduledTask
         myBPA.ItemName = teValueName.Text
         myBPA.Description = TeDescription.Text
         myBPA.ScheduledTaskState = cbDisabled.Checked

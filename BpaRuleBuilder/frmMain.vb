@@ -368,7 +368,7 @@ Public Class frmMain
                     Me.teSVCItemName.Text = oBPA.Name
                     Me.teServiceValueName.Text = oBPA.ItemName
                     Select Case oBPA.ServiceStartMode
-                        Case ServiceStartup.DISABLED
+                        Case ServiceStartup.Disabled
                             Me.CBEServiceStartup.SelectedIndex = 3
                         Case ServiceStartup.Auto
                             Me.CBEServiceStartup.SelectedIndex = 0
@@ -382,7 +382,7 @@ Public Class frmMain
                     Select Case oBPA.ServiceStatus
                         Case ServiceStatus.running
                             Me.CBEServiceStatus.SelectedIndex = 0
-                        Case ServiceStatus.STOPPED
+                        Case ServiceStatus.stopped
                             Me.CBEServiceStatus.SelectedIndex = 1
                     End Select
 
