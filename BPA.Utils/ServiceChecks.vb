@@ -7,13 +7,13 @@ Public Module ServiceChecks
     Function GetServiceStatus(ByRef bparule As BPARule) As Boolean
         ' Assumed fixable unless the service is shown to be absent; other failures leave it True.
         bparule.canbefixed = True
-        Dim service1 As ServiceController = Nothing
+        Dim service As ServiceController = Nothing
         Try
             Dim scName As String = bparule.ItemName
-            service1 = OpenService(scName)
+            service = OpenService(scName)
 
             ' Test if service doesn't even exist or was otherwise not accessible.
-            If service1 Is Nothing Then
+            If service Is Nothing Then
                 bparule.extendeddetails = "Service is not installed"
                 bparule.canbefixed = False
                 Return False
@@ -23,15 +23,15 @@ Public Module ServiceChecks
             Select Case bparule.ServiceStatus
 
                 Case BPA.Types.ENUMS.ServiceStatus.running
-                    If service1.Status <> ServiceControllerStatus.Running Then
+                    If service.Status <> ServiceControllerStatus.Running Then
                         bparule.extendeddetails = "Service is not running"
-                        bparule.ActualValue = service1.Status.ToString
+                        bparule.ActualValue = service.Status.ToString
                         Return False
                     End If
                 Case BPA.Types.ENUMS.ServiceStatus.stopped
-                    If service1.Status <> ServiceControllerStatus.Stopped Then
+                    If service.Status <> ServiceControllerStatus.Stopped Then
                         bparule.extendeddetails = "Service is not stopped"
-                        bparule.ActualValue = service1.Status.ToString
+                        bparule.ActualValue = service.Status.ToString
                         Return False
                     End If
                 ' A rule with no Running or Stopped requirement skips the run-state check and is
@@ -86,19 +86,19 @@ Public Module ServiceChecks
             bparule.extendeddetails = "An error Occurred while evaluating the service: " + ex.Message
             Return False
         Finally
-            If service1 IsNot Nothing Then service1.Dispose()
+            If service IsNot Nothing Then service.Dispose()
         End Try
     End Function
     Function SetServiceStatus(ByRef bparule As BPARule) As Boolean
-        Dim service1 As ServiceController = Nothing
+        Dim service As ServiceController = Nothing
         Try
             Dim scName As String = bparule.ItemName
 
             ' Get the service.
-            service1 = OpenService(scName)
+            service = OpenService(scName)
 
             ' Test if service doesn't even exist or was otherwise not accessible.
-            If service1 Is Nothing Then
+            If service Is Nothing Then
                 bparule.extendeddetails = "Service is not installed"
                 Return False
             End If
@@ -112,14 +112,14 @@ Public Module ServiceChecks
             ' required service status
             Select Case bparule.ServiceStatus
                 Case BPA.Types.ENUMS.ServiceStatus.running
-                    If service1.Status <> ServiceControllerStatus.Running Then
-                        service1.Start()
+                    If service.Status <> ServiceControllerStatus.Running Then
+                        service.Start()
                         ' Waits at most 30 seconds, from TimeSpan(hours, minutes, seconds) = (0,
                         ' 0, 30).
-                        service1.WaitForStatus(ServiceControllerStatus.Running, New TimeSpan(0, 0, 30))
+                        service.WaitForStatus(ServiceControllerStatus.Running, New TimeSpan(0, 0, 30))
                         ' A successful start returns here without the startup re-check further
                         ' down.
-                        If service1.Status = ServiceControllerStatus.Running Then
+                        If service.Status = ServiceControllerStatus.Running Then
                             Return True
                         Else
                             bparule.extendeddetails = "Service did not start in time, a timeout was hit"
@@ -127,10 +127,10 @@ Public Module ServiceChecks
                         End If
                     End If
                 Case BPA.Types.ENUMS.ServiceStatus.stopped
-                    If service1.Status <> ServiceControllerStatus.Stopped Then
-                        service1.Stop()
-                        service1.WaitForStatus(ServiceControllerStatus.Stopped, New TimeSpan(0, 0, 30))
-                        If service1.Status = ServiceControllerStatus.Stopped Then
+                    If service.Status <> ServiceControllerStatus.Stopped Then
+                        service.Stop()
+                        service.WaitForStatus(ServiceControllerStatus.Stopped, New TimeSpan(0, 0, 30))
+                        If service.Status = ServiceControllerStatus.Stopped Then
                             Return True
                         Else
                             bparule.extendeddetails = "Service did not stop in time, a timeout was hit"
@@ -179,7 +179,7 @@ Public Module ServiceChecks
             bparule.extendeddetails = "An error Occurred while evaluating the service: " + ex.Message
             Return False
         Finally
-            If service1 IsNot Nothing Then service1.Dispose()
+            If service IsNot Nothing Then service.Dispose()
         End Try
     End Function
 
@@ -189,17 +189,17 @@ Public Module ServiceChecks
     ''' throws InvalidOperationException then.
     ''' </summary>
     Private Function OpenService(ByVal scName As String) As ServiceController
-        Dim service1 As New ServiceController(scName)
+        Dim service As New ServiceController(scName)
         Try
-            Dim status As ServiceControllerStatus = service1.Status
-            Return service1
+            Dim status As ServiceControllerStatus = service.Status
+            Return service
         Catch ex As InvalidOperationException
-            service1.Dispose()
+            service.Dispose()
             Return Nothing
         End Try
     End Function
 
-    Public Function GetServiceStartMode(bparule As BPARule, ByRef i As ServiceStartup, ByRef extendeddetails As String) As Boolean
+    Public Function GetServiceStartMode(bparule As BPARule, ByRef startmode As ServiceStartup, ByRef extendeddetails As String) As Boolean
         Dim rootkey As RegistryKey = Nothing
         Dim subkey As RegistryKey = Nothing
         Try
@@ -213,16 +213,16 @@ Public Module ServiceChecks
                     ' DelayedAutoStart is consulted only when Start is 2; if absent it counts as
                     ' False.
                     If CBool(subkey.GetValue("DelayedAutoStart", False)) Then
-                        i = ENUMS.ServiceStartup.AutoDelay
+                        startmode = ENUMS.ServiceStartup.AutoDelay
                     Else
-                        i = ENUMS.ServiceStartup.Auto
+                        startmode = ENUMS.ServiceStartup.Auto
                     End If
                     Return True
                 Case 3
-                    i = ENUMS.ServiceStartup.Manual
+                    startmode = ENUMS.ServiceStartup.Manual
                     Return True
                 Case 4
-                    i = ENUMS.ServiceStartup.Disabled
+                    startmode = ENUMS.ServiceStartup.Disabled
                     Return True
                 ' Any Start value other than 2, 3 or 4 is treated as an error.
                 Case Else

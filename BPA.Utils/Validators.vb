@@ -2,7 +2,7 @@ Imports System.Collections.Generic
 
 Public Class Validators
 
-    Public Shared Function ValidateRegistryPath(ByVal Path As String, ByRef ExEr As String) As Boolean
+    Public Shared Function ValidateRegistryPath(ByVal Path As String, ByRef errormsg As String) As Boolean
         Dim lstPre As New List(Of String)
         lstPre.Add("hkcu")
         lstPre.Add("hklm")

@@ -8,7 +8,7 @@ Imports System.Xml.Serialization
 
 Public Class frmAnalyzerMain
     Public autofix As Boolean = False
-    Public bl As BPARuleSet
+    Public bparuleset As BPARuleSet
     Public hasloaded = False
     ''' <summary>
     ''' Reads switches starting with "-" or "/", split at "=" into name and value. For example
@@ -49,7 +49,7 @@ Public Class frmAnalyzerMain
     ''' Hides the rule builder menu when bparulebuilder.exe is not beside this program. Command line
     ''' handling runs last, so the form is already set up before any file is loaded.
     ''' </summary>
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal p As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAnalyzerMain_Load(ByVal sender As System.Object, ByVal p As System.EventArgs) Handles MyBase.Load
         If IO.File.Exists(My.Application.Info.DirectoryPath & "\bparulebuilder.exe") = False Then
             Me.OpenRuleBuilderToolStripMenuItem.Enabled = False
         End If
@@ -72,15 +72,15 @@ Public Class frmAnalyzerMain
     ''' index is the status used across the form: 0 passed, 1 failed and cannot be fixed, 2 failed
     ''' and fixable. These match the order of the ImageList keys.
     ''' </summary>
-    Public Sub AddLVItem(ByVal result As Boolean, ByVal i As BPARule, ByVal lvi As ListViewItem)
+    Public Sub AddLVItem(ByVal result As Boolean, ByVal bparule As BPARule, ByVal lvi As ListViewItem)
         If Me.InvokeRequired Then
             Dim d As New DelegateAddLVItem(AddressOf AddLVItem)
-            Me.Invoke(d, New Object() {result, i, lvi})
+            Me.Invoke(d, New Object() {result, bparule, lvi})
         Else
             If result = True Then
                 lvi.ImageIndex = 0
             Else
-                If Not i.canbefixed Then
+                If Not bparule.canbefixed Then
                     lvi.ImageIndex = 1
                 Else
                     lvi.ImageIndex = 2
@@ -94,7 +94,7 @@ Public Class frmAnalyzerMain
     Private Sub LoadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadToolStripMenuItem.Click
         OFD.ShowDialog()
     End Sub
-    Private Sub frmMain_ResizeEnd(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
+    Private Sub frmAnalyzerMain_ResizeEnd(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         Me.lvRules.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
         Me.lvRules.AutoResizeColumns(ColumnHeaderAutoResizeStyle.HeaderSize)
     End Sub
@@ -180,7 +180,7 @@ Public Class frmAnalyzerMain
                 teTaskItemName.Text = item.Name
                 teTaskPath.Text = item.Path
                 tetaskValueName.Text = item.ItemName
-                cbTaskDisabled.Checked = item.ScheduledTaskState
+                cbTaskEnabled.Checked = item.ScheduledTaskState
             Case BPARuleType.INISetting
                 tcDetails.SelectedTab = tpIni
                 teiniName.Text = item.Name
@@ -198,9 +198,9 @@ Public Class frmAnalyzerMain
     ''' Runs on the worker thread. Only AddLVItem may touch lvRules, because it marshals to the UI
     ''' thread.
     ''' </summary>
-    Private Sub Bgprocess_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgProcess.DoWork
+    Private Sub bgProcess_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgProcess.DoWork
         Me.globallvilist.Clear()
-        For Each item In Me.bl.RuleSet
+        For Each item In Me.bparuleset.RuleSet
             ' Cleared so text from an earlier run is not shown for this one.
             item.extendeddetails = ""
             Dim lvi As New ListViewItem
@@ -246,7 +246,7 @@ Public Class frmAnalyzerMain
     ''' <summary>
     ''' Runs on the UI thread after every full check, including the refresh that FixItems starts.
     ''' </summary>
-    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgProcess.RunWorkerCompleted
+    Private Sub bgProcess_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgProcess.RunWorkerCompleted
         Dim Pass As Integer = 0
         Dim NotApplicable As Integer = 0
         Dim Fail As Integer = 0
@@ -342,7 +342,7 @@ Public Class frmAnalyzerMain
                     ' DTDs or external resources while it is read.
                     Dim settings As New XmlReaderSettings With {.DtdProcessing = DtdProcessing.Ignore, .XmlResolver = Nothing}
                     Using XR = XmlReader.Create(SR, settings)
-                        bl = DirectCast(serialiser.Deserialize(XR), BPARuleSet)
+                        bparuleset = DirectCast(serialiser.Deserialize(XR), BPARuleSet)
                     End Using
                     SR.Close()
                 End Using

@@ -34,7 +34,7 @@ Partial Class addTask
         Me.Label3 = New System.Windows.Forms.Label()
         Me.teName = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.cbDisabled = New System.Windows.Forms.CheckBox()
+        Me.cbEnabled = New System.Windows.Forms.CheckBox()
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -134,22 +134,22 @@ Partial Class addTask
         Me.Label1.TabIndex = 13
         Me.Label1.Text = "Item Name:"
         '
-        'cbDisabled
+        'cbEnabled
         '
-        Me.cbDisabled.AutoSize = True
-        Me.cbDisabled.Location = New System.Drawing.Point(137, 108)
-        Me.cbDisabled.Name = "cbDisabled"
-        Me.cbDisabled.Size = New System.Drawing.Size(166, 17)
-        Me.cbDisabled.TabIndex = 26
-        Me.cbDisabled.Text = "This Task Should be Enabled"
-        Me.cbDisabled.UseVisualStyleBackColor = True
+        Me.cbEnabled.AutoSize = True
+        Me.cbEnabled.Location = New System.Drawing.Point(137, 108)
+        Me.cbEnabled.Name = "cbEnabled"
+        Me.cbEnabled.Size = New System.Drawing.Size(166, 17)
+        Me.cbEnabled.TabIndex = 26
+        Me.cbEnabled.Text = "This Task Should be Enabled"
+        Me.cbEnabled.UseVisualStyleBackColor = True
         '
         'addTask
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(314, 282)
-        Me.Controls.Add(Me.cbDisabled)
+        Me.Controls.Add(Me.cbEnabled)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.sbCancel)
         Me.Controls.Add(Me.sbSave)
@@ -182,5 +182,5 @@ Partial Class addTask
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents teName As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents cbDisabled As System.Windows.Forms.CheckBox
+    Friend WithEvents cbEnabled As System.Windows.Forms.CheckBox
 End Class

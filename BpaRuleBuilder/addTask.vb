@@ -34,7 +34,7 @@ Public Class addTask
             teName.Text = basicregistryrule.Name
             tePath.Text = basicregistryrule.Path
             TeDescription.Text = basicregistryrule.Description
-            cbDisabled.Checked = basicregistryrule.ScheduledTaskState
+            cbEnabled.Checked = basicregistryrule.ScheduledTaskState
             teValueName.Text = basicregistryrule.ItemName
 
         Else
@@ -55,7 +55,7 @@ Public Class addTask
         myBPA.type = BPA.Types.ENUMS.BPARuleType.ScheduledTask
         myBPA.ItemName = teValueName.Text
         myBPA.Description = TeDescription.Text
-        myBPA.ScheduledTaskState = cbDisabled.Checked
+        myBPA.ScheduledTaskState = cbEnabled.Checked
         myBPA.Name = teName.Text
         myBPA.Path = tePath.Text
         myBPA.UUID = currentUUID.ToString

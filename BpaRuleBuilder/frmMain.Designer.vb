@@ -71,7 +71,7 @@ Partial Class frmMain
         Me.tpIni = New System.Windows.Forms.TabPage()
         Me.tpTask = New System.Windows.Forms.TabPage()
         Me.teTaskPath = New System.Windows.Forms.TextBox()
-        Me.cbTaskDisabled = New System.Windows.Forms.CheckBox()
+        Me.cbTaskEnabled = New System.Windows.Forms.CheckBox()
         Me.tetaskValueName = New System.Windows.Forms.TextBox()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.Label12 = New System.Windows.Forms.Label()
@@ -511,7 +511,7 @@ Partial Class frmMain
         'tpTask
         '
         Me.tpTask.Controls.Add(Me.teTaskPath)
-        Me.tpTask.Controls.Add(Me.cbTaskDisabled)
+        Me.tpTask.Controls.Add(Me.cbTaskEnabled)
         Me.tpTask.Controls.Add(Me.tetaskValueName)
         Me.tpTask.Controls.Add(Me.Label11)
         Me.tpTask.Controls.Add(Me.Label12)
@@ -534,16 +534,16 @@ Partial Class frmMain
         Me.teTaskPath.Size = New System.Drawing.Size(267, 38)
         Me.teTaskPath.TabIndex = 34
         '
-        'cbTaskDisabled
+        'cbTaskEnabled
         '
-        Me.cbTaskDisabled.AutoSize = True
-        Me.cbTaskDisabled.Enabled = False
-        Me.cbTaskDisabled.Location = New System.Drawing.Point(148, 105)
-        Me.cbTaskDisabled.Name = "cbTaskDisabled"
-        Me.cbTaskDisabled.Size = New System.Drawing.Size(166, 17)
-        Me.cbTaskDisabled.TabIndex = 33
-        Me.cbTaskDisabled.Text = "This Task Should be Enabled"
-        Me.cbTaskDisabled.UseVisualStyleBackColor = True
+        Me.cbTaskEnabled.AutoSize = True
+        Me.cbTaskEnabled.Enabled = False
+        Me.cbTaskEnabled.Location = New System.Drawing.Point(148, 105)
+        Me.cbTaskEnabled.Name = "cbTaskEnabled"
+        Me.cbTaskEnabled.Size = New System.Drawing.Size(166, 17)
+        Me.cbTaskEnabled.TabIndex = 33
+        Me.cbTaskEnabled.Text = "This Task Should be Enabled"
+        Me.cbTaskEnabled.UseVisualStyleBackColor = True
         '
         'tetaskValueName
         '
@@ -776,7 +776,7 @@ Partial Class frmMain
     Friend WithEvents tpIni As System.Windows.Forms.TabPage
     Friend WithEvents tpTask As System.Windows.Forms.TabPage
     Friend WithEvents teTaskPath As System.Windows.Forms.TextBox
-    Friend WithEvents cbTaskDisabled As System.Windows.Forms.CheckBox
+    Friend WithEvents cbTaskEnabled As System.Windows.Forms.CheckBox
     Friend WithEvents tetaskValueName As System.Windows.Forms.TextBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Label12 As System.Windows.Forms.Label

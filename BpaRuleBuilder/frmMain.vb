@@ -106,19 +106,19 @@ Public Class frmMain
                     Me.additem(oRegform.PassBackBPA, oRegform.isEdit)
                 End If
             ElseIf sender.GetType Is My.Forms.AddService.GetType Then
-                Dim oRegform As AddService = sender
-                If oRegform.hassaved = True Then
-                    Me.additem(oRegform.PassBackBPA, oRegform.isEdit)
+                Dim oService As AddService = sender
+                If oService.hassaved = True Then
+                    Me.additem(oService.PassBackBPA, oService.isEdit)
                 End If
             ElseIf sender.GetType Is My.Forms.AddINI.GetType Then
-                Dim oRegform As AddINI = sender
-                If oRegform.hassaved = True Then
-                    Me.additem(oRegform.PassBackBPA, oRegform.isEdit)
+                Dim oini As AddINI = sender
+                If oini.hassaved = True Then
+                    Me.additem(oini.PassBackBPA, oini.isEdit)
                 End If
             ElseIf sender.GetType Is My.Forms.addTask.GetType Then
-                Dim oRegform As addTask = sender
-                If oRegform.hassaved = True Then
-                    Me.additem(oRegform.PassBackBPA, oRegform.isEdit)
+                Dim otask As addTask = sender
+                If otask.hassaved = True Then
+                    Me.additem(otask.PassBackBPA, otask.isEdit)
                 End If
             End If
         End If
@@ -152,10 +152,10 @@ Public Class frmMain
             oselectedItem = Me.lvRules.SelectedItems(0)
 
             Dim uuiditem As String = oselectedItem.Tag
-            For Each brula In globalBPAlist.RuleSet
-                If brula.UUID = uuiditem Then
+            For Each rule In GlobalBPAList.RuleSet
+                If rule.UUID = uuiditem Then
                     bItemSelected = True
-                    oBPA = brula
+                    oBPA = rule
                     Exit For
                 End If
             Next
@@ -276,16 +276,16 @@ Public Class frmMain
     ''' Writes the current rule set to the chosen file, replacing any existing one.
     ''' </summary>
     Private Sub SFD_FileOk(sender As Object, e As CancelEventArgs) Handles SFD.FileOk
-        For Each brula In Me.GlobalBPAList.RuleSet
+        For Each rule In Me.GlobalBPAList.RuleSet
             ' A rule without a UUID gets a new one, so its row can be matched after a reload.
-            If brula.UUID Is Nothing Then
-                brula.UUID = Guid.NewGuid.ToString
+            If rule.UUID Is Nothing Then
+                rule.UUID = Guid.NewGuid.ToString
 
             End If
             ' These are cleared on the in-memory rules themselves, so they are gone after saving,
             ' not only in the file.
-            brula.extendeddetails = Nothing
-            brula.ActualValue = Nothing
+            rule.extendeddetails = Nothing
+            rule.ActualValue = Nothing
 
         Next
 
@@ -408,7 +408,7 @@ Public Class frmMain
                     Me.teTaskItemName.Text = oBPA.Name
                     Me.teTaskPath.Text = oBPA.Path
                     Me.tetaskValueName.Text = oBPA.ItemName
-                    Me.cbTaskDisabled.Checked = oBPA.ScheduledTaskState
+                    Me.cbTaskEnabled.Checked = oBPA.ScheduledTaskState
                 Case BPARuleType.INISetting
                     Me.tcDetails.SelectedTab = Me.tpIni
                     Me.teiniName.Text = oBPA.Name

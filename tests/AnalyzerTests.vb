@@ -53,7 +53,7 @@ Public Class AnalyzerTests
         End Using
         Using analyzer As New frmAnalyzerMain
             LoadRules(analyzer, file)
-            Assert.Equal(rules.Select(AddressOf Describe), analyzer.bl.RuleSet.Select(AddressOf Describe))
+            Assert.Equal(rules.Select(AddressOf Describe), analyzer.bparuleset.RuleSet.Select(AddressOf Describe))
             Assert.Equal({0, 2, 2, 1, 1, 2, 1}, RowImages(analyzer.lvRules))
             Assert.Equal("Total Items: (4) - Items Passed: (1) - Items Failed: (3)", analyzer.TSStatus.Text)
         End Using

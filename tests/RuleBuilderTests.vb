@@ -50,7 +50,7 @@ Public Class RuleBuilderTests
             task.teName.Text = "Task"
             task.tePath.Text = "\Demo"
             task.teValueName.Text = "Backup"
-            task.cbDisabled.Checked = True
+            task.cbEnabled.Checked = True
             task.sbSave.PerformClick()
 
             Dim rules As List(Of BPARule) = builder.GlobalBPAList.RuleSet
