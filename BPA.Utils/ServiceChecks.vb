@@ -9,8 +9,7 @@ Public Module ServiceChecks
         bparule.canbefixed = True
         Dim service As ServiceController = Nothing
         Try
-            Dim scName As String = bparule.ItemName
-            service = OpenService(scName)
+            service = OpenService(bparule.ItemName)
 
             ' Test if service doesn't even exist or was otherwise not accessible.
             If service Is Nothing Then
@@ -92,10 +91,8 @@ Public Module ServiceChecks
     Function SetServiceStatus(ByRef bparule As BPARule) As Boolean
         Dim service As ServiceController = Nothing
         Try
-            Dim scName As String = bparule.ItemName
-
             ' Get the service.
-            service = OpenService(scName)
+            service = OpenService(bparule.ItemName)
 
             ' Test if service doesn't even exist or was otherwise not accessible.
             If service Is Nothing Then

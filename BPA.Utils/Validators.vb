@@ -13,7 +13,7 @@ Public Class Validators
         lstPre.Add("hkey_classes_root")
         lstPre.Add("hkey_users")
         ' An empty path returns False.
-        If Path.ToString.Length > 0 Then
+        If Path.Length > 0 Then
             ' Only the first segment is tested, case-insensitively, and it must be a whole hive
             ' name; the rest is not examined.
             For Each prefix As String In lstPre

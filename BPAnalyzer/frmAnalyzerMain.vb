@@ -399,8 +399,8 @@ Public Class frmAnalyzerMain
                             If Not fixresult Then fixresult = True
                         End If
                     Case BPARuleType.INISetting
-                        Dim iniresult As Object = INI.SetINIvalue(b)
-                        If Not iniresult Then
+                        itemresult = INI.SetINIvalue(b)
+                        If Not itemresult Then
                             Dialogs.RaiseMsgBox("BP Analyzer", "Failed to set: " & b.Name & " - " & b.extendeddetails, 2, False, Nothing)
                         Else
                             If Not fixresult Then fixresult = True

@@ -46,8 +46,7 @@ Public Class AddINI
             teValueName.Text = PassBackBPA.ItemName
             teExpectedValue.Text = PassBackBPA.ExpectedValue
         Else
-            Dim gg As System.Guid = System.Guid.NewGuid
-            currentUUID = gg.ToString
+            currentUUID = Guid.NewGuid.ToString
         End If
 
     End Sub
@@ -68,7 +67,7 @@ Public Class AddINI
             newBpa.ExpectedValue = teExpectedValue.Text
             newBpa.Path = Me.tePath.Text
             'new uuid for a new rule, old one for an edit
-            newBpa.UUID = currentUUID.ToString
+            newBpa.UUID = currentUUID
             ' The passed-in rule is replaced, not changed, so cancelling leaves it as it was.
             PassBackBPA = newBpa
             hassaved = True

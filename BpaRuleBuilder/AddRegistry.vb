@@ -16,8 +16,6 @@ Public Class AddRegistry
     ''' </summary>
     Private Function ValidateSave() As Boolean
 
-        Dim isValid As Boolean = False
-
         Dim errormsg As String = ""
         If Not Validators.ValidateRegistryPath(tePath.Text, errormsg) Then
             Return False
@@ -53,11 +51,11 @@ Public Class AddRegistry
             ' AddRegistry_Load, or edited rules change type.
             Select Case cbType.SelectedIndex
 
-                Case = 0
+                Case 0
                     bpa.type = ENUMS.BPARuleType.RegistryString
-                Case = 1
+                Case 1
                     bpa.type = ENUMS.BPARuleType.RegistryExpandableString
-                Case = 2
+                Case 2
                     bpa.type = ENUMS.BPARuleType.RegistryDword
 
             End Select
@@ -67,7 +65,7 @@ Public Class AddRegistry
             bpa.Name = teName.Text
             bpa.ExpectedValue = teExpectedValue.Text
             bpa.Path = tePath.Text
-            bpa.UUID = currentUUID.ToString
+            bpa.UUID = currentUUID
             PassBackBPA = bpa
             hassaved = True
 
@@ -81,8 +79,6 @@ Public Class AddRegistry
     Private Sub AddRegistry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' In edit mode PassBackBPA must already be set, since it is read here.
         If isEdit Then
-            Dim x As BPARule = PassBackBPA
-
             ' The UUID is kept so the edited rule replaces the original.
             currentUUID = PassBackBPA.UUID
             teName.Text = PassBackBPA.Name
@@ -104,9 +100,7 @@ Public Class AddRegistry
 
         Else
 
-            Dim Id As Guid = Guid.NewGuid
-
-            currentUUID = Id.ToString
+            currentUUID = Guid.NewGuid.ToString
         End If
 
 

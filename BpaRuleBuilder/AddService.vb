@@ -52,8 +52,7 @@ Public Class AddService
                 End Select
             End If
         Else
-            Dim newuuid As Guid = Guid.NewGuid()
-            currentUUID = newuuid.ToString
+            currentUUID = Guid.NewGuid.ToString
         End If
 
     End Sub
@@ -72,7 +71,7 @@ Public Class AddService
             bparule.Name = teName.Text
             bparule.ItemName = teValueName.Text
             bparule.type = ENUMS.BPARuleType.Service
-            Select Case CBEStartup.SelectedIndex()
+            Select Case CBEStartup.SelectedIndex
                 Case 0
                     bparule.ServiceStartMode = ENUMS.ServiceStartup.Auto
                 Case 1
@@ -89,7 +88,7 @@ Public Class AddService
                     bparule.ServiceStatus = ENUMS.ServiceStatus.stopped
             End Select
 
-            bparule.UUID = currentUUID.ToString()
+            bparule.UUID = currentUUID
 
             Me.PassBackBPA = bparule
             hassaved = True

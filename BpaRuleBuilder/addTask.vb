@@ -27,21 +27,17 @@ Public Class addTask
         ' When isEdit is set, PassBackBPA must already hold the rule to edit; its UUID is kept so
         ' the saved rule keeps the same identity.
         If isEdit Then
-            Dim basicregistryrule As BPA.Types.BPARule
-
-            basicregistryrule = Me.PassBackBPA
-            currentUUID = basicregistryrule.UUID
-            teName.Text = basicregistryrule.Name
-            tePath.Text = basicregistryrule.Path
-            TeDescription.Text = basicregistryrule.Description
-            cbEnabled.Checked = basicregistryrule.ScheduledTaskState
-            teValueName.Text = basicregistryrule.ItemName
+            currentUUID = PassBackBPA.UUID
+            teName.Text = PassBackBPA.Name
+            tePath.Text = PassBackBPA.Path
+            TeDescription.Text = PassBackBPA.Description
+            cbEnabled.Checked = PassBackBPA.ScheduledTaskState
+            teValueName.Text = PassBackBPA.ItemName
 
         Else
             ' A new rule gets a fresh GUID once, at load, so it stays fixed however often Save is
             ' pressed.
-            Dim guid = System.Guid.NewGuid()
-            currentUUID = guid.ToString
+            currentUUID = Guid.NewGuid.ToString
         End If
     End Sub
 
@@ -58,7 +54,7 @@ Public Class addTask
         myBPA.ScheduledTaskState = cbEnabled.Checked
         myBPA.Name = teName.Text
         myBPA.Path = tePath.Text
-        myBPA.UUID = currentUUID.ToString
+        myBPA.UUID = currentUUID
         Me.PassBackBPA = myBPA
         ' Callers read hassaved after closing; Cancel leaves it False and PassBackBPA untouched.
         Me.hassaved = True

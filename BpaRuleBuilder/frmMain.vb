@@ -21,16 +21,13 @@ Public Class frmMain
             ' When the loop exits early, i holds the index of the rule with the same UUID.
             For Each rule In GlobalBPAList.RuleSet
                 If rule.UUID = bpa.UUID Then
-                    rule = Nothing
-                    rule = bpa
                     Exit For
                 End If
                 i = i + 1
             Next
-            ' Assigning the loop variable does not change the list. This indexed write is what
-            ' replaces the stored rule. When no rule has the UUID (it was removed, or another
-            ' profile was loaded, while its editor was open), i is past the end and nothing is
-            ' replaced.
+            ' This indexed write is what replaces the stored rule. When no rule has the UUID (it
+            ' was removed, or another profile was loaded, while its editor was open), i is past the
+            ' end and nothing is replaced.
             If i < GlobalBPAList.RuleSet.Count Then GlobalBPAList.RuleSet.Item(i) = bpa
         Else
             GlobalBPAList.RuleSet.Add(bpa)
@@ -52,7 +49,7 @@ Public Class frmMain
             Next
             ' The row goes with its rule, so no row means the edit has nothing to replace.
             If oedit Is Nothing Then
-                Dialogs.RaiseMsgBox("BPA Editor", "Could not find an edititem to update", 1, False, 0)
+                Dialogs.RaiseMsgBox("BPA Editor", "Could not find an edititem to update", 1, False, Nothing)
                 bErrored = True
             End If
         Else
