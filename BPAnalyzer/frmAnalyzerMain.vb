@@ -49,7 +49,7 @@ Public Class frmAnalyzerMain
     ''' Hides the rule builder menu when bparulebuilder.exe is not beside this program. Command line
     ''' handling runs last, so the form is already set up before any file is loaded.
     ''' </summary>
-    Private Sub frmAnalyzerMain_Load(ByVal sender As System.Object, ByVal p As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAnalyzerMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If IO.File.Exists(My.Application.Info.DirectoryPath & "\bparulebuilder.exe") = False Then
             Me.OpenRuleBuilderToolStripMenuItem.Enabled = False
         End If

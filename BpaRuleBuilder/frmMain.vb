@@ -253,15 +253,15 @@ Public Class frmMain
             If rule.UUID Is Nothing Then
                 rule.UUID = Guid.NewGuid.ToString
             End If
-            Dim Oldrule As New ListViewItem
-            Oldrule.Text = rule.Name
-            Oldrule.Tag = rule.UUID
-            Oldrule.SubItems.Add(Translations.RuleTypeToString(rule))
-            Oldrule.SubItems.Add(Translations.RuleTypeOutputToString(rule))
+            Dim olv As New ListViewItem
+            olv.Text = rule.Name
+            olv.Tag = rule.UUID
+            olv.SubItems.Add(Translations.RuleTypeToString(rule))
+            olv.SubItems.Add(Translations.RuleTypeOutputToString(rule))
 
 
-            Oldrule.SubItems.Add(rule.Description)
-            Me.lvRules.Items.Add(Oldrule)
+            olv.SubItems.Add(rule.Description)
+            Me.lvRules.Items.Add(olv)
         Next
         ' Swapped in after the rows exist, so every row has a rule with its UUID.
         Me.GlobalBPAList = GlobalRuleSet
